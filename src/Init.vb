@@ -43,7 +43,7 @@ Public Module Init
     ''' <summary>用户的级别，不同的级别登陆，数据库链接等参数不同</summary>
     Public thisUserJB As e_UserJB = e_UserJB.县区级
     ''' <summary>数据库操作层</summary>
-    Public db As PUB_SqlDB = New PUB_SqlDB("203.0.113.10", "sa", "<password>")
+    Public db As PUB_SqlDB = New PUB_SqlDB(My.Settings.ServerName, "sa", "<password>")
 
     Public thisDate As String
 #Region "常用"
