@@ -473,6 +473,7 @@ Public Class PUB_SqlDB
             sql &= "TEL VARCHAR(15) ,"
             sql &= "FUN Float ,"
             sql &= "PASSWORD VARCHAR(15) ,"
+            sql &= "OP bit DEFAULT 1 ,"
             sql &= "SFZH VARCHAR(24) )"
         cn.Open()
         Dim cm As New SqlClient.SqlCommand

@@ -503,7 +503,7 @@ Friend Class Session
     Private Sub Catalog(ByVal toks As List(Of Token))
         Dim i = 2
         Dim name = ReadName(toks, i)
-        Dim key = P(name.ToLowerInvariant)
+        Dim key = name.ToLowerInvariant
         Select Case toks(0).Text.ToUpperInvariant & " " & toks(1).Text.ToUpperInvariant
             Case "CREATE DATABASE"
                 If Read("SELECT 1 FROM tsql.sysdatabases WHERE name = $1::tsql.citext", P(name)).Item2.Count > 0 Then Throw New TsqlError(1801, "Database '" & name & "' already exists. Choose a different database name.")
@@ -512,18 +512,18 @@ Friend Class Session
             Case "DROP DATABASE"
                 If Read("SELECT 1 FROM tsql.sysdatabases WHERE name = $1::tsql.citext", P(name)).Item2.Count = 0 Then Throw New TsqlError(3701, "Cannot drop the database '" & name & "', because it does not exist or you do not have permission.")
                 Run("DROP SCHEMA " & Ident(name.ToLowerInvariant) & " CASCADE")
-                Run("DELETE FROM tsql.procs WHERE db = $1", key)
-                Run("DELETE FROM tsql.types WHERE db = $1", key)
+                Run("DELETE FROM tsql.procs WHERE db = $1", P(key))
+                Run("DELETE FROM tsql.types WHERE db = $1", P(key))
                 Run("DELETE FROM tsql.sysdatabases WHERE name = $1::tsql.citext", P(name))
             Case "CREATE TYPE"
                 If TypeDef(name) IsNot Nothing Then Throw New TsqlError(219, "The type '" & name & "' already exists, or you do not have permission to create it.")
                 Dim open = toks.FindIndex(i, Function(x) x.IsOp("("))
                 Dim cols = toks.GetRange(open, FindClose(toks, open) - open + 1)
-                Run("INSERT INTO tsql.types VALUES (current_schema(), $1, $2)", key, P(String.Join(" ", cols.Select(AddressOf RawText))))
+                Run("INSERT INTO tsql.types VALUES (current_schema(), $1, $2)", P(key), P(String.Join(" ", cols.Select(AddressOf RawText))))
             Case "DROP TYPE"
-                If Run("DELETE FROM tsql.types WHERE db = current_schema() AND name = $1", key) = 0 Then Throw New TsqlError(218, "Cannot find the type '" & name & "', because it does not exist or you do not have permission.")
+                If Run("DELETE FROM tsql.types WHERE db = current_schema() AND name = $1", P(key)) = 0 Then Throw New TsqlError(218, "Cannot find the type '" & name & "', because it does not exist or you do not have permission.")
             Case Else
-                If Run("DELETE FROM tsql.procs WHERE db = current_schema() AND name = $1", key) = 0 Then Throw New TsqlError(3701, "Cannot drop the procedure '" & name & "', because it does not exist or you do not have permission.")
+                If Run("DELETE FROM tsql.procs WHERE db = current_schema() AND name = $1", P(key)) = 0 Then Throw New TsqlError(3701, "Cannot drop the procedure '" & name & "', because it does not exist or you do not have permission.")
         End Select
     End Sub
 
@@ -548,9 +548,9 @@ Friend Class Session
         End While
         If asAt + 1 >= toks.Count Then Throw New TsqlError(102, "Incorrect syntax near '" & name & "'.")
         Dim params = s.Source.Substring(toks(i).Pos, toks(asAt).Pos - toks(i).Pos)
-        Dim key = P(name.ToLowerInvariant)
-        If Read("SELECT 1 FROM tsql.procs WHERE db = current_schema() AND name = $1", key).Item2.Count > 0 Then Throw New TsqlError(2714, "There is already an object named '" & name & "' in the database.")
-        Run("INSERT INTO tsql.procs VALUES (current_schema(), $1, $2, $3)", key, P(params), P(s.Source.Substring(toks(asAt + 1).Pos)))
+        Dim key = name.ToLowerInvariant
+        If Read("SELECT 1 FROM tsql.procs WHERE db = current_schema() AND name = $1", P(key)).Item2.Count > 0 Then Throw New TsqlError(2714, "There is already an object named '" & name & "' in the database.")
+        Run("INSERT INTO tsql.procs VALUES (current_schema(), $1, $2, $3)", P(key), P(params), P(s.Source.Substring(toks(asAt + 1).Pos)))
     End Sub
 #End Region
 
@@ -582,13 +582,12 @@ CREATE OR REPLACE FUNCTION tsql.str(float8, integer DEFAULT 10, integer DEFAULT 
   $$ SELECT CASE WHEN length(r) > $2 THEN repeat('*', $2) ELSE lpad(r, $2) END FROM (SELECT round($1::numeric, $3)::text AS r) s $$;
 CREATE OR REPLACE FUNCTION tsql.bit_eq(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$ SELECT $1 = ($2 <> 0) $$;
 CREATE OR REPLACE FUNCTION tsql.bit_ne(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$ SELECT $1 <> ($2 <> 0) $$;
-DO $$ BEGIN
-  IF NOT EXISTS (SELECT 1 FROM pg_operator o JOIN pg_namespace n ON n.oid = o.oprnamespace WHERE n.nspname = 'tsql') THEN
-    CREATE OPERATOR tsql.+ (LEFTARG = text, RIGHTARG = text, FUNCTION = textcat);
-    CREATE OPERATOR tsql.= (LEFTARG = boolean, RIGHTARG = integer, FUNCTION = tsql.bit_eq);
-    CREATE OPERATOR tsql.<> (LEFTARG = boolean, RIGHTARG = integer, FUNCTION = tsql.bit_ne);
-  END IF;
-END $$;
+DROP OPERATOR IF EXISTS tsql.+ (text, text);
+CREATE OPERATOR tsql.+ (LEFTARG = text, RIGHTARG = text, FUNCTION = textcat);
+DROP OPERATOR IF EXISTS tsql.= (boolean, integer);
+CREATE OPERATOR tsql.= (LEFTARG = boolean, RIGHTARG = integer, FUNCTION = tsql.bit_eq);
+DROP OPERATOR IF EXISTS tsql.<> (boolean, integer);
+CREATE OPERATOR tsql.<> (LEFTARG = boolean, RIGHTARG = integer, FUNCTION = tsql.bit_ne);
 UPDATE pg_cast SET castcontext = 'a' WHERE castsource = 'integer'::regtype AND casttarget = 'boolean'::regtype;
 "
 

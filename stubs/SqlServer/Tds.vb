@@ -153,11 +153,9 @@ Friend Class TdsConnection
                 session.RunBatch(Encoding.Unicode.GetString(msg, CInt(r.BaseStream.Position), msg.Length - CInt(r.BaseStream.Position)), Me)
             End If
             DoneToken(If(inRpc, &HFE, &HFD), 0, 0, 0)
-        Catch ex As TsqlError
-            ErrorToken(ex.Number, 16, ex.Message)
-            DoneToken(If(inRpc, &HFE, &HFD), 2, 0, 0)
         Catch ex As Exception
-            ErrorToken(50000, 16, ex.Message)
+            Console.Error.WriteLine("Msg " & If(TypeOf ex Is TsqlError, CType(ex, TsqlError).Number, 50000) & ": " & ex.Message)
+            ErrorToken(If(TypeOf ex Is TsqlError, CType(ex, TsqlError).Number, 50000), 16, ex.Message)
             DoneToken(If(inRpc, &HFE, &HFD), 2, 0, 0)
         End Try
     End Sub

@@ -1,0 +1,66 @@
+Imports elviTix
+
+''' <summary>
+''' A small exam, made as 考试项目 makes one and uploaded as 成绩导入 uploads it, through the
+''' program's own PUB_SqlDB, on the SQL Server stand-in: ten students of county 1322, schools
+''' 132201 and 132202, total YW+SX+YY.
+''' </summary>
+Public Class ExamFixture
+    Public Const Base = "G2099", Table = "T20261201132200"
+    Public Const KMs = "考号,姓名,语文,数学,英语,物理,化学,生物,历史,地理,政治,身份证号"
+
+    Public Sub New()
+        Using d As New Dialogs
+            Make()
+            Assert.Empty(d.Messages)
+        End Using
+    End Sub
+
+    Private Sub Make()
+        Login("G132201")
+        db.DataTable_Modify("DROP DATABASE " & Base, "master")
+        Assert.True(db.CreatDB_TABLE_PORC(Base))
+        Assert.Equal(1, db.DataTable_Modify("Insert Into ksdj (ID,MC,KMs,FZs,DATE1,DATE2,DATAIMPORTIDs,KSDWID,ZFXK) VALUES('" & Table &
+            "','宿城区高三期末','" & KMs & "','0,0,150,150,150,100,100,100,100,100,100,0','2026-12-01','2026-12-31','G132202','1322','YW+SX+YY')", Base))
+        Assert.True(db.CreateCJTable(Table, Base))
+        Assert.True(db.DataTable_Modify(Students(), Table, "ImportsCJ", Base))
+    End Sub
+
+    ''' <summary>Sets the globals that Login sets for a user ID.</summary>
+    Public Shared Sub Login(ByVal id As String)
+        thisUserID = id
+        thisUserDWID = id.Substring(1, id.Length - IIf(id.Length > 9, 5, 3))
+        thisUserJB = 4 - thisUserDWID.Length / 2
+        XD = id.Substring(0, 1)
+        tihsUserXQID = id.Substring(1, 2)
+        DSDM = id.Substring(1, 2)
+        BJDMLen = If(id.StartsWith("C"), 10, 8)
+        thisDate = "2026-12-15"
+    End Sub
+
+    ''' <summary>
+    ''' The upload table in cj_dt's column order. 孙三's WL 87.5 is the B+ cutoff, stored as 87;
+    ''' 李四's 87.2 is just above it. 王八 has no YY, 陈十 no electives, 冯九 a 15-digit SFZH.
+    ''' </summary>
+    Public Shared Function Students() As DataTable
+        Dim dt As New DataTable
+        For Each c In {"ID", "XM", "YW", "YJ", "SX", "SJ", "YY", "WL", "HX", "SW", "LS", "DL", "ZZ", "TY", "WJ", "SFZH"}
+            dt.Columns.Add(c, If(c = "ID" OrElse c = "XM" OrElse c = "SFZH", GetType(String), GetType(Double)))
+        Next
+        Dim rows = {({"13220101001", "赵一", 130, 140, 120, 98, 90}), ({"13220101002", "钱二", 125, 135, 115, 95, 85}),
+                    ({"13220101003", "孙三", 120, 120, 110, 87.5, 80}), ({"13220102004", "李四", 115, 110, 105, 87.2, 75}),
+                    ({"13220102005", "周五", 110, 100, 100, 80, 70}), ({"13220201006", "吴六", 105, 95, 95, 75, 65}),
+                    ({"13220201007", "郑七", 100, 90, 90, 70, 60}), ({"13220201008", "王八", 95, 85, Nothing, 65, 55}),
+                    ({"13220202009", "冯九", 90, 80, 80, 60, 50}), ({"13220202010", "陈十", 85, 75, 75, Nothing, Nothing})}
+        For k = 0 To rows.Length - 1
+            Dim r = rows(k)
+            Dim sfzh = If(k = 8, "321300080101009", "3213002008010100" & (10 + k))
+            dt.Rows.Add(r(0), r(1), r(2), 0, r(3), 0, If(r(4), DBNull.Value), If(r(5), DBNull.Value), If(r(6), DBNull.Value), 0, 0, 0, 0, 0, 0, sfzh)
+        Next
+        Return dt
+    End Function
+
+    Public Shared Function Query(ByVal sql As String, Optional ByVal base As String = Base) As DataTable
+        Return db.DataTable_Get(sql, base)
+    End Function
+End Class
