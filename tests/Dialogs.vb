@@ -14,8 +14,10 @@ Friend Class Dialogs
     Public Answer As DialogResult = DialogResult.Yes
     Public OnForm As Action(Of Form)
 
-    Public Sub New()
+    ''' <param name="own">the forms that the test itself opens</param>
+    Public Sub New(ByVal ParamArray own() As Form)
         seen.UnionWith(Application.OpenForms.Cast(Of Form))
+        seen.UnionWith(own)
         AddHandler timer.Tick, AddressOf Tick
         timer.Start()
     End Sub
