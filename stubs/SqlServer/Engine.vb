@@ -612,6 +612,7 @@ UPDATE pg_cast SET castcontext = 'a' WHERE castsource = 'integer'::regtype AND c
             Using cmd As New NpgsqlCommand(Setup, c)
                 cmd.ExecuteNonQuery()
             End Using
+            c.ReloadTypes()
         End Using
     End Sub
 #End Region
