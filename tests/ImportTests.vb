@@ -1,0 +1,69 @@
+Imports elviTix
+
+''' <summary>Making an exam and uploading its scores: the procedures, table types and parameters of the stand-in.</summary>
+Public Class ImportTests
+    Implements IClassFixture(Of ExamFixture)
+
+    Private Shared Function Cklists() As String()
+        Return ExamFixture.Query("select cklist from stuInfo order by sfzh").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray
+    End Function
+
+    <Fact>
+    Public Sub UploadComputesTotalsSportsGradesAndRegistersStudents()
+        Dim dt = ExamFixture.Query("select id,zf,ty,yy,wla,hxa from " & ExamFixture.Table & " order by id")
+        Assert.Equal(10, dt.Rows.Count)
+        Assert.Equal(390.0, dt.Rows(0)("zf"))
+        Assert.Equal(180.0, dt.Rows(7)("zf"))
+        Assert.Equal(0.0, dt.Rows(7)("yy"))
+        Assert.Equal({False, True}, {dt.Rows(8)("ty"), dt.Rows(9)("ty")})
+        Assert.Equal({1, 2, 4, 4, 8, 16, 16, 16, 16, 64}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("wla"))).ToArray)
+        Assert.Equal({1, 2, 4, 8, 8, 16, 16, 16, 16, 64}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("hxa"))).ToArray)
+        Dim k = ExamFixture.Query("select wlap,wla,wlbp,wlb,wlc,swap from ksdj where id='" & ExamFixture.Table & "'").Rows(0)
+        Assert.Equal({98, 95, 87, 80, 60}, k.ItemArray.Take(5).Select(Function(v) CInt(v)).ToArray)
+        Assert.Equal(DBNull.Value, k("swap"))
+        Assert.Equal(Enumerable.Repeat(ExamFixture.Table, 9), Cklists())
+    End Sub
+
+    <Fact>
+    Public Sub UploadingAgainKeepsTheListsAndTheGrades()
+        Assert.True(db.DataTable_Modify(ExamFixture.Students(), ExamFixture.Table, "ImportsCJ", ExamFixture.Base))
+        Assert.True(db.scABC(ExamFixture.Table, "scabc", ExamFixture.Base))
+        Assert.Equal(Enumerable.Repeat(ExamFixture.Table, 9), Cklists())
+        Assert.Equal(10, ExamFixture.Query("select count(*) from " & ExamFixture.Table & " where wla is not null").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub FileToTableStoresTheFilesBytes()
+        db.DataTable_Modify("create table files (id nvarchar(10), data varbinary(max))", ExamFixture.Base)
+        db.DataTable_Modify("delete from files", ExamFixture.Base)
+        db.DataTable_Modify("insert into files (id) values ('k1')", ExamFixture.Base)
+        Dim path = IO.Path.GetTempFileName()
+        Dim bytes = Enumerable.Range(0, 9000).Select(Function(i) CByte(i Mod 251)).ToArray
+        IO.File.WriteAllBytes(path, bytes)
+        Assert.True(db.FileToTable(path, "id", "k1", "data", "files", ExamFixture.Base))
+        Assert.Equal(bytes, ExamFixture.Query("select data from files where id='k1'").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub 考试项目_CreatesAnExamInANewYearsDatabase()
+        ExamFixture.Login("G139901")
+        db.DataTable_Modify("DROP DATABASE G2043", "master")
+        db.DataTable_Modify("delete from myUser where id='G139902'", "mark_public")
+        db.DataTable_Modify("Insert Into myUser (id,xm,fun,tel,dw,password) VALUES('G139902','导入员',2,'','测试区','1111')", "mark_public")
+        Using f As New 考试项目, d As New Dialogs(f)
+            f.Show()
+            f.Comnj.SelectedIndex = 0 : f.ComXQ.SelectedIndex = 0
+            f.Dksrq.Value = #10/10/2040# : f.Djzrq.Value = #10/20/2040#
+            f.LView.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(3).Text = "G139902").Checked = True
+            For Each c In {f.Ckh, f.Cxm, f.Cyw, f.Csx, f.Cyy, f.Cwl, f.Csfzh}
+                c.Checked = True
+            Next
+            f.Text_ksmc1.Text = "期中"
+            f.Button1.PerformClick()
+            Assert.Equal({"考试项目已建成！"}, d.Messages)
+        End Using
+        Dim k = ExamFixture.Query("select mc,kms,fzs,zfxk,dataimportids from ksdj", "G2043").Rows(0)
+        Assert.Equal({"高一第一学期期中", "考号,姓名,语文,数学,英语,物理,身份证号", "0,0,160,160,120,120,0", "YW+SX+YY+WL", "G139902"}, k.ItemArray.Select(Function(v) CStr(v).Replace(thisDWMC, "")).ToArray)
+        Assert.Equal(0, ExamFixture.Query("select count(*) from T20401010139900", "G2043").Rows(0)(0))
+    End Sub
+End Class
