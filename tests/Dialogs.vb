@@ -13,6 +13,8 @@ Friend Class Dialogs
     Public ReadOnly Shown As New List(Of Form)
     Public Answer As DialogResult = DialogResult.Yes
     Public OnForm As Action(Of Form)
+    ''' <summary>The file that an open or save dialog is answered with.</summary>
+    Public FileName As String
 
     ''' <param name="own">the forms that the test itself opens</param>
     Public Sub New(ByVal ParamArray own() As Form)
@@ -29,6 +31,9 @@ Friend Class Dialogs
                 Dim field = Function(name As String) f.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
                 Messages.Add(CStr(field("msgbox_text")))
                 f.DialogResult = If(CType(field("msgbox_buttons"), MessageBoxButtons) = MessageBoxButtons.YesNo, Answer, DialogResult.OK)
+            ElseIf f.GetType.Name = "DialogForm" AndAlso FileName IsNot Nothing Then
+                f.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                f.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
             Else
                 Shown.Add(f)
                 If OnForm IsNot Nothing Then OnForm(f) Else f.Close()

@@ -3,10 +3,10 @@ Imports elviTix
 ''' <summary>
 ''' A small exam, made as 考试项目 makes one and uploaded as 成绩导入 uploads it, through the
 ''' program's own PUB_SqlDB, on the SQL Server stand-in: ten students of county 1322, schools
-''' 132201 and 132202, total YW+SX+YY.
+''' 132201 and 132202, total YW+SX+YY. On 2096-12-15 it is the open exam of 高三, first term.
 ''' </summary>
 Public Class ExamFixture
-    Public Const Base = "G2099", Table = "T20261201132200"
+    Public Const Base = "G2097", Table = "T20961201132200"
     Public Const KMs = "考号,姓名,语文,数学,英语,物理,化学,生物,历史,地理,政治,身份证号"
 
     Public Sub New()
@@ -18,10 +18,12 @@ Public Class ExamFixture
 
     Private Sub Make()
         Login("G132201")
+        db.DataTable_Modify("delete from dm where xd='高中' and id in ('13','1322','132201','132202')", "mark_public")
+        db.DataTable_Modify("insert into dm (id,mc,sx,xd) values ('13','宿迁市',0,'高中'),('1322','宿城区',10,'高中'),('132201','宿迁中学',50,'高中'),('132202','宿城中学',51,'高中')", "mark_public")
         db.DataTable_Modify("DROP DATABASE " & Base, "master")
         Assert.True(db.CreatDB_TABLE_PORC(Base))
         Assert.Equal(1, db.DataTable_Modify("Insert Into ksdj (ID,MC,KMs,FZs,DATE1,DATE2,DATAIMPORTIDs,KSDWID,ZFXK) VALUES('" & Table &
-            "','宿城区高三期末','" & KMs & "','0,0,150,150,150,100,100,100,100,100,100,0','2026-12-01','2026-12-31','G132202','1322','YW+SX+YY')", Base))
+            "','宿城区高三期末','" & KMs & "','0,0,150,150,150,100,100,100,100,100,100,0','2096-12-01','2096-12-31','G132202','1322','YW+SX+YY')", Base))
         Assert.True(db.CreateCJTable(Table, Base))
         Assert.True(db.DataTable_Modify(Students(), Table, "ImportsCJ", Base))
     End Sub
@@ -35,7 +37,7 @@ Public Class ExamFixture
         tihsUserXQID = id.Substring(1, 2)
         DSDM = id.Substring(1, 2)
         BJDMLen = If(id.StartsWith("C"), 10, 8)
-        thisDate = "2026-12-15"
+        thisDate = "2096-12-15"
     End Sub
 
     ''' <summary>
