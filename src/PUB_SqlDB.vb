@@ -16,9 +16,10 @@ Public Class PUB_SqlDB
     ''' </summary>
     ''' <param name="sql">SQL语言</param>
     ''' <param name="DataBaseName">数据库名称</param>
+    ''' <param name="Paras">SQL中的参数</param>
     ''' <returns>返回一个数据表(DATATABLE)</returns>
     ''' <remarks></remarks>
-    Public Function DataTable_Get(ByVal sql As String, ByVal DataBaseName As String) As DataTable
+    Public Function DataTable_Get(ByVal sql As String, ByVal DataBaseName As String, ByVal ParamArray Paras() As SqlClient.SqlParameter) As DataTable
         ' The connection opens outside the Try, so a failure to connect throws to the caller. Only
         ' a SqlException from Fill becomes Nothing, which callers treat as a network or server
         ' error.
@@ -26,6 +27,7 @@ Public Class PUB_SqlDB
         cn.Open()
         Dim dt As New DataTable
         Using myAdapter As New SqlClient.SqlDataAdapter(sql, cn)
+            myAdapter.SelectCommand.Parameters.AddRange(Paras)
             Try
                 myAdapter.Fill(dt)
             Catch ex As SqlClient.SqlException

@@ -86,4 +86,232 @@ Partial Public Class 报表
             MyBase.Dispose(disposing)
         End Try
     End Sub
+#Region "公共选项"
+    Private Sub 报表_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        YS_JB = Class_Enum.A_Class.YSJB_Val.TJRJY
+        Com_NJ.SelectedIndex = Array.IndexOf(New String() {"G", "C", "X"}, Init.XD)
+    End Sub
+    Private Sub 报表_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Me.Dispose()
+    End Sub
+    Private Sub Com_NJ_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Com_NJ.SelectedIndexChanged
+        thisXDzc = "GCX".Substring(Com_NJ.SelectedIndex, 1)
+        ComJC.Items.Clear()
+        Dim dt As DataTable = db.DataTable_Get("SELECT name FROM sysdatabases WHERE name like @name order by name", "master", New SqlClient.SqlParameter("@name", thisXDzc & "____"))
+        If dt Is Nothing Then Exit Sub
+        For Each dr As DataRow In dt.Rows
+            ComJC.Items.Add(dr("name").ToString.Substring(1).Trim & "年")
+        Next
+    End Sub
+    Private Sub ComJC_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComJC.SelectedIndexChanged
+        TabC.Enabled = False
+        If ComJC.SelectedIndex = -1 Then Exit Sub
+        thisBaseName = thisXDzc & ComJC.Text.Substring(0, 4)
+        '本单位及上下级单位的考试
+        Dim dt As DataTable = db.DataTable_Get("select * from KSDJ where @dw like KSDWID+'%' or KSDWID like @dw+'%' order by ID", thisBaseName, New SqlClient.SqlParameter("@dw", thisUserDWID))
+        Com_MC.Tag = 0
+        Com_MC.DisplayMember = "MC"
+        Com_MC.ValueMember = "ID"
+        Com_MC.DataSource = dt
+        Com_MC.SelectedIndex = -1
+        Com_MC.Tag = 1
+        If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then Com_MC.SelectedIndex = 0
+    End Sub
+    Private Sub Com_MC_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Com_MC.SelectedIndexChanged
+        If Com_MC.Tag = 0 OrElse Com_MC.SelectedIndex = -1 Then Exit Sub
+        thisKSXMRow = CType(Com_MC.SelectedItem, DataRowView).Row
+        thisTableName = thisKSXMRow("ID").ToString.Trim
+        xkName = thisKSXMRow("KMs").ToString.Trim.Split(","c)
+        xkFZ = Array.ConvertAll(thisKSXMRow("FZs").ToString.Trim.Split(","c), Function(fz) CInt(Val(fz)))
+        Dim dw As New DataTable
+        dw.Columns.Add("单位")
+        dw.Rows.Add(thisKSXMRow("KSDWID").ToString.Trim)
+        dmTOmc(dw)
+        LabDate.Text = "考试日期：" & CDate(thisKSXMRow("DATE1")).ToString("yyyy-MM-dd")
+        LabFZ.Text = "考试单位：" & dw.Rows(0)(0)
+        LabLM.Text = "上报栏目：" & thisKSXMRow("KMs")
+        For Each c As Control In New Control() {TabC, PanKL, Check_hwj, G2WL, Butt_FSD_OK, Butt_JF2_OK, Butt_4A_OK, Butt_6_ok, Butt_ys_ok}
+            c.Enabled = True
+        Next
+        '学生成绩查询的县区
+        Com_cx_xq.DisplayMember = "mc"
+        Com_cx_xq.ValueMember = "id"
+        Com_cx_xq.DataSource = db.DataTable_Get("select id,mc from dm where xd=@xd and len(id)=4 and id like @dw+'%' order by sx", "mark_public",
+            New SqlClient.SqlParameter("@xd", Com_NJ.Text), New SqlClient.SqlParameter("@dw", thisUserDWID.Substring(0, Math.Min(4, thisUserDWID.Length))))
+    End Sub
+    Private Sub Rad0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rad0.Click, Rad1.CheckedChanged, Rad2.Click, Rad3.Click
+        thisKL = Math.Max(0, Array.FindIndex(New RadioButton() {Rad0, Rad1, Rad2, Rad3}, Function(r) r.Checked))
+    End Sub
+    Private Sub Rad_s_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rad_s.Click, Rad_xQ.Click, Rad_xx.Click
+        YS_JB = If(Rad_s.Checked, Class_Enum.A_Class.YSJB_Val.TJRJY, If(Rad_xQ.Checked, Class_Enum.A_Class.YSJB_Val.SRJY, Class_Enum.A_Class.YSJB_Val.J4JY))
+    End Sub
+    Private Sub Check_hwj_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check_hwj.CheckedChanged, G2WL.CheckedChanged
+        seleWJ = Check_hwj.Checked
+        Init.G2 = G2WL.Checked
+    End Sub
+    Private Sub Com_dsq_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Com_dsq.SelectedIndexChanged
+        Dim dt As DataTable = db.DataTable_Get("select id from dm where mc=@mc and len(id)=2", "mark_public", New SqlClient.SqlParameter("@mc", Com_dsq.Text))
+        If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then tihsUserXQID = dt.Rows(0)(0).ToString.Trim
+    End Sub
+    Private Sub TabC_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabC.SelectedIndexChanged
+        TabPagaName = TabC.SelectedTab.Text
+        If TabC.SelectedTab Is OUTCJ Then OutTable(GetCXTable("", thisUserDWID, thisTableName, thisBaseName), TabPagaName, 0)
+    End Sub
+#End Region
+
+#Region "分析"
+    ''' <summary>显示分析结果；有结果时导出按钮有效</summary>
+    Private Sub ShowGrid(ByVal dt As DataTable, ByVal outButton As Button)
+        mainDT = dt
+        Grid.DataSource = Nothing
+        Grid2.DataSource = Nothing
+        If outButton IsNot Nothing Then outButton.Enabled = dt IsNot Nothing
+        If dt Is Nothing Then
+            MsgBox("没有查到数据", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        If dt.Columns.Contains("sx") Then dt.DefaultView.Sort = "sx"
+        Grid.DataSource = dt
+        For Each c As DataGridViewColumn In Grid.Columns
+            c.Visible = Not {"sx", "no"}.Contains(c.Name.ToLower)
+        Next
+    End Sub
+    ''' <summary>空格分隔的整数；有非数字的项或没有一项时返回 Nothing</summary>
+    Private Function ReadNumbers(ByVal text As String) As Integer()
+        Dim parts() As String = text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+        If parts.Length = 0 OrElse Not parts.All(Function(p) IsNumeric(p)) Then Return Nothing
+        Return Array.ConvertAll(parts, Function(p) CInt(p))
+    End Function
+    Private Sub Check_ysw_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check_ysw.CheckedChanged, Check_ysw.Click, Check_ys.Click
+        Dim ck As CheckBox = sender
+        Check_ysw.Checked = ck.Checked
+        Check_ys.Checked = ck.Checked
+        seleZF = IIf(ck.Checked, "yw+sx+yy", "zf")
+    End Sub
+    Private Sub Butt_FSD_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_FSD_OK.Click
+        Dim points() As Integer = ReadNumbers(TextVal.Text)
+        If points Is Nothing OrElse points.Length < 2 Then
+            MsgBox("请输入两个以上的名次或分数，并用空格分隔", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        ShowGrid(GetFsdTable(points, thisTableName, thisBaseName, thisKL, seleZF, seleWJ, sele1B1C), Butt_fsd_out)
+        Lab_hxf.Text = String.Join(" ", points)
+    End Sub
+    Private Sub RadYW_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadYW.Click, RadYJ.Click, RadSX.Click, RadSJ.Click, RadYY.Click, RadWL.Click, RadHX.Click, RadSW.Click, RadLS.Click, RadDL.Click, RadZZ.Click
+        jfXKName = CType(sender, RadioButton).Text
+        Dim k As Integer = Array.IndexOf(xkName, jfXKName)
+        jmfz = If(k = -1, 0, xkFZ(k))
+        Butt_jf_ok.Enabled = jmfz > 0
+        If jmfz = 0 Then MsgBox("本次考试没有" & jfXKName & "的卷面分", MsgBoxStyle.Information, "提示")
+    End Sub
+    Private Sub Butt_jf_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_jf_ok.Click
+        ShowGrid(GetJFTable(jfXKName, thisTableName, thisBaseName, jmfz, thisKL, seleWJ), Butt_jf_out)
+    End Sub
+    Private Sub Butt_JF2_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_JF2_OK.Click
+        ShowGrid(GetJF2Table(xkName.Where(Function(x, i) xkFZ(i) > 0).ToArray, thisTableName, thisBaseName, thisKL, seleWJ), Butt_JF2_OUT)
+    End Sub
+    Private Sub RadWLA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadWLA.Click, RadHXA.Click, RadSWA.Click, RadLSA.Click, RadDLA.Click, RadZZA.Click
+        seleKabc = CType(sender, RadioButton).Text
+        Butt1_ABC_OK.Enabled = True
+    End Sub
+    Private Sub Butt1_ABC_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt1_ABC_OK.Click
+        ShowGrid(GetABCTable(seleKabc, thisTableName, thisBaseName, seleWJ), Butt1_ABC_OUT)
+        Dim xk As String = FieldName2(seleKabc)
+        Lab_abchx.Text = String.Format("划线分 A+:{0} A:{1} B+:{2} B:{3} C:{4}", thisKSXMRow(xk & "AP"), thisKSXMRow(xk & "A"), thisKSXMRow(xk & "BP"), thisKSXMRow(xk & "B"), thisKSXMRow(xk & "C"))
+    End Sub
+    Private Sub Radwlsw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radwlsw.Click, Radwlhx.Click, Radlszz.Click, Radlsdl.Click
+        seleKabc2 = String.Join("+", CType(sender, RadioButton).Text.Split("+"c).Select(Function(x) FieldName2(x) & "A"))
+        Butt2_ABC_OK.Enabled = True
+    End Sub
+    Private Sub Butt2_ABC_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt2_ABC_OK.Click
+        ShowGrid(Get2ABCTable(seleKabc2, thisTableName, thisBaseName, seleWJ), Butt2_ABC_OUT)
+    End Sub
+    Private Sub Butt_4A_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_4A_OK.Click
+        ShowGrid(Get4ATable(thisTableName, thisBaseName), Butt_4A_OUT)
+    End Sub
+    Private Sub Butt_1A_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_1A_OK.Click
+        ShowGrid(Get1ATable(thisTableName, thisBaseName), Butt_4A_OUT)
+    End Sub
+    ''' <summary>一本、二本划线分和边缘分</summary>
+    Private Function ReadLines() As Integer()
+        Dim hx() As Integer = ReadNumbers(Text_1hxf.Text & " " & Text_2hxf.Text & " " & Text_byf.Text)
+        If hx Is Nothing OrElse hx.Length <> 3 Then
+            MsgBox("一本、二本划线分和边缘分都必须是数字", MsgBoxStyle.Information, "提示")
+            Return Nothing
+        End If
+        Return hx
+    End Function
+    Private Sub Butt_6_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_6_ok.Click
+        Dim hx() As Integer = ReadLines()
+        If hx Is Nothing Then Exit Sub
+        ShowGrid(Get6Table(hx(0), hx(1), hx(2), thisTableName, thisBaseName, thisKL, seleWJ), Butt_6_out)
+        Butt_6_mx_out.Enabled = Butt_6_out.Enabled
+    End Sub
+    Private Sub Butt_ys_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_ys_ok.Click
+        If Not IsNumeric(Text_ys.Text) Then
+            MsgBox("前N名必须是数字", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        ShowGrid(GetYSTable(BJALLKS, CInt(Text_ys.Text), thisTableName, thisBaseName, YS_JB, thisKL, seleZF, seleWJ), Butt_ys_out)
+        If mainDT IsNot Nothing Then Grid2.DataSource = BJALLKS
+    End Sub
+    Private Sub Com_cx_xq_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Com_cx_xq.SelectedIndexChanged
+        If Com_cx_xq.SelectedIndex = -1 Then Exit Sub
+        Dim xq As String = Com_cx_xq.SelectedValue.ToString.Trim
+        CX_thisSelectID = If(thisUserDWID.StartsWith(xq), thisUserDWID, xq)
+        Com_cx_xx.DisplayMember = "mc"
+        Com_cx_xx.ValueMember = "id"
+        Com_cx_xx.DataSource = db.DataTable_Get("select id,mc from dm where xd=@xd and len(id)=6 and id like @xq+'%' and id like @dw+'%' order by sx", "mark_public",
+            New SqlClient.SqlParameter("@xd", Com_NJ.Text), New SqlClient.SqlParameter("@xq", xq), New SqlClient.SqlParameter("@dw", thisUserDWID))
+        Com_cx_xx.SelectedIndex = -1
+        Butt_cx_ok.Enabled = True
+    End Sub
+    Private Sub Com_cx_xx_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Com_cx_xx.SelectedIndexChanged
+        If Com_cx_xx.SelectedIndex > -1 Then CX_thisSelectID = Com_cx_xx.SelectedValue.ToString.Trim
+    End Sub
+    Private Sub Butt_cx_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_cx_ok.Click
+        ShowGrid(GetCXTable(Text_cx_xm.Text.Trim, CX_thisSelectID, thisTableName, thisBaseName), Nothing)
+    End Sub
+    Private Sub Butt_cx_help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_cx_help.Click
+        MsgBox("学生成绩查询：" & vbCrLf & vbCrLf &
+               "    1.选择县区，再选择学校（不选学校时查询整个县区）；" & vbCrLf & vbCrLf &
+               "    2.输入学生姓名或其中一部分（也可以是考号的一部分），不输入时列出全部学生；" & vbCrLf & vbCrLf &
+               "    3.单击[确定]。", MsgBoxStyle.Information, "帮助")
+    End Sub
+#End Region
+
+#Region "导出"
+    ''' <summary>把表导出到用户指定的Excel文件；colStart为第一个导出的列，默认跳过 sx、id、No</summary>
+    Private Sub OutTable(ByVal dt As DataTable, ByVal title As String, Optional ByVal colStart As Integer = -1)
+        If dt Is Nothing Then Exit Sub
+        If colStart = -1 Then
+            colStart = 0
+            While colStart < dt.Columns.Count AndAlso {"sx", "id", "no"}.Contains(dt.Columns(colStart).ColumnName.ToLower)
+                colStart += 1
+            End While
+        End If
+        title = thisKSXMRow("MC").ToString.Trim & title
+        Using sfd As New SaveFileDialog With {.Title = "导出到Excel文件", .Filter = "Excel文件(*.xls)|*.xls|Excel文件(*.xlsx)|*.xlsx", .FileName = title}
+            If sfd.ShowDialog() <> DialogResult.OK Then Exit Sub
+            savePth = sfd.FileName
+        End Using
+        Dim names() As String = dt.Columns.Cast(Of DataColumn).Skip(colStart).Select(Function(c) If(FieldName1(c.ColumnName) = "", c.ColumnName, FieldName1(c.ColumnName))).ToArray
+        OutExec(title, 30, 16, Nothing, 0, Nothing, names, names.Select(Function(n, i) If(i = 0, 16, 0)).ToArray, dt, colStart, savePth)
+    End Sub
+    Private Sub Butt_fsd_out_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_fsd_out.Click, Butt_jf_out.Click, Butt_JF2_OUT.Click, Butt1_ABC_OUT.Click, Butt2_ABC_OUT.Click, Butt_4A_OUT.Click, Butt_6_out.Click, Butt_ys_out.Click
+        OutTable(mainDT, TabPagaName)
+    End Sub
+    ''' <summary>达线明细表：总分达到二本线减边缘分的学生（一本、二本达线生和边缘生），按总分排名</summary>
+    Private Sub Butt_6_mx_out_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_6_mx_out.Click
+        Dim hx() As Integer = ReadLines()
+        If hx Is Nothing Then Exit Sub
+        Dim scope As String = thisUserDWID.Substring(0, Math.Min(YS_JB, thisUserDWID.Length))
+        Dim dr() As DataRow = Get6Table(hx(0), hx(1) - hx(2), 0, thisTableName, thisBaseName, thisKL, seleWJ).Select("ID='" & scope & "'")
+        If dr.Length = 0 OrElse IsDBNull(dr(0)("二本达线")) Then
+            MsgBox("没有达线的学生", MsgBoxStyle.Information, "提示")
+            Exit Sub
+        End If
+        OutTable(GetYSTable(BJALLKS, dr(0)("二本达线"), thisTableName, thisBaseName, scope.Length, thisKL, "zf", seleWJ Or scope.Length < 6), "达线明细表")
+    End Sub
+#End Region
 End Class

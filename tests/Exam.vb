@@ -41,23 +41,30 @@ Public Class ExamFixture
     End Sub
 
     ''' <summary>
-    ''' The upload table in cj_dt's column order. 孙三's WL 87.5 is the B+ cutoff, stored as 87;
-    ''' 李四's 87.2 is just above it. 王八 has no YY, 陈十 no electives, 冯九 a 15-digit SFZH.
+    ''' The upload table in cj_dt's column order: 物理 or 历史 and one more elective each, but 陈十
+    ''' (none). 孙三's WL 87.5 is the B cutoff, stored as 87; 李四's 87.2 is just above it. 王八 has
+    ''' no YY; 冯九's SFZH has 15 digits.
     ''' </summary>
     Public Shared Function Students() As DataTable
         Dim dt As New DataTable
         For Each c In {"ID", "XM", "YW", "YJ", "SX", "SJ", "YY", "WL", "HX", "SW", "LS", "DL", "ZZ", "TY", "WJ", "SFZH"}
             dt.Columns.Add(c, If(c = "ID" OrElse c = "XM" OrElse c = "SFZH", GetType(String), GetType(Double)))
         Next
-        Dim rows = {({"13220101001", "赵一", 130, 140, 120, 98, 90}), ({"13220101002", "钱二", 125, 135, 115, 95, 85}),
-                    ({"13220101003", "孙三", 120, 120, 110, 87.5, 80}), ({"13220102004", "李四", 115, 110, 105, 87.2, 75}),
-                    ({"13220102005", "周五", 110, 100, 100, 80, 70}), ({"13220201006", "吴六", 105, 95, 95, 75, 65}),
-                    ({"13220201007", "郑七", 100, 90, 90, 70, 60}), ({"13220201008", "王八", 95, 85, Nothing, 65, 55}),
-                    ({"13220202009", "冯九", 90, 80, 80, 60, 50}), ({"13220202010", "陈十", 85, 75, 75, Nothing, Nothing})}
+        '            ID             XM     YW   SX   YY       WL       HX       SW       LS       DL       ZZ
+        Dim rows = {({"13220101001", "赵一", 130, 140, 120, 98, 90, Nothing, Nothing, Nothing, Nothing}),
+                    ({"13220101002", "钱二", 125, 135, 115, 95, 85, Nothing, Nothing, Nothing, Nothing}),
+                    ({"13220101003", "孙三", 120, 120, 110, 87.5, 80, Nothing, Nothing, Nothing, Nothing}),
+                    ({"13220102004", "李四", 115, 110, 105, 87.2, Nothing, 75, Nothing, Nothing, Nothing}),
+                    ({"13220102005", "周五", 110, 100, 100, 80, Nothing, 70, Nothing, Nothing, Nothing}),
+                    ({"13220201006", "吴六", 105, 95, 95, Nothing, Nothing, Nothing, 75, Nothing, 65}),
+                    ({"13220201007", "郑七", 100, 90, 90, Nothing, Nothing, Nothing, 70, Nothing, 60}),
+                    ({"13220201008", "王八", 95, 85, Nothing, Nothing, Nothing, Nothing, 65, 55, Nothing}),
+                    ({"13220202009", "冯九", 90, 80, 80, Nothing, Nothing, Nothing, 60, 50, Nothing}),
+                    ({"13220202010", "陈十", 85, 75, 75, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing})}
         For k = 0 To rows.Length - 1
-            Dim r = rows(k)
+            Dim v = rows(k).Select(Function(x) If(x, DBNull.Value)).ToArray
             Dim sfzh = If(k = 8, "321300080101009", "3213002008010100" & (10 + k))
-            dt.Rows.Add(r(0), r(1), r(2), 0, r(3), 0, If(r(4), DBNull.Value), If(r(5), DBNull.Value), If(r(6), DBNull.Value), 0, 0, 0, 0, 0, 0, sfzh)
+            dt.Rows.Add(v(0), v(1), v(2), 0, v(3), 0, v(4), v(5), v(6), v(7), v(8), v(9), v(10), 0, 0, sfzh)
         Next
         Return dt
     End Function

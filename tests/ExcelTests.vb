@@ -69,7 +69,7 @@ Public Class ExcelTests
         End Using
         Dim t = ExamFixture.Query("select zf,wla from " & ExamFixture.Table & " where id='13220102004'").Rows(0)
         Assert.Equal(330.0, t("zf"))
-        Assert.Equal(4S, t("wla"))
+        Assert.Equal(8S, t("wla"))
     End Sub
 
     <Fact>

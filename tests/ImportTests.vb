@@ -10,17 +10,16 @@ Public Class ImportTests
 
     <Fact>
     Public Sub UploadComputesTotalsSportsGradesAndRegistersStudents()
-        Dim dt = ExamFixture.Query("select id,zf,ty,yy,wla,hxa from " & ExamFixture.Table & " order by id")
+        Dim dt = ExamFixture.Query("select id,zf,ty,yy,wla,lsa from " & ExamFixture.Table & " order by id")
         Assert.Equal(10, dt.Rows.Count)
         Assert.Equal(390.0, dt.Rows(0)("zf"))
         Assert.Equal(180.0, dt.Rows(7)("zf"))
         Assert.Equal(0.0, dt.Rows(7)("yy"))
         Assert.Equal({False, True}, {dt.Rows(8)("ty"), dt.Rows(9)("ty")})
-        Assert.Equal({1, 2, 4, 4, 8, 16, 16, 16, 16, 64}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("wla"))).ToArray)
-        Assert.Equal({1, 2, 4, 8, 8, 16, 16, 16, 16, 64}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("hxa"))).ToArray)
-        Dim k = ExamFixture.Query("select wlap,wla,wlbp,wlb,wlc,swap from ksdj where id='" & ExamFixture.Table & "'").Rows(0)
-        Assert.Equal({98, 95, 87, 80, 60}, k.ItemArray.Take(5).Select(Function(v) CInt(v)).ToArray)
-        Assert.Equal(DBNull.Value, k("swap"))
+        Assert.Equal({1, 4, 8, 8, 16, 64, 64, 64, 64, 64}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("wla"))).ToArray)
+        Assert.Equal({64, 64, 64, 64, 64, 1, 4, 16, 16, 64}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("lsa"))).ToArray)
+        Dim k = ExamFixture.Query("select wlap,wla,wlbp,wlb,wlc from ksdj where id='" & ExamFixture.Table & "'").Rows(0)
+        Assert.Equal({98, 98, 95, 87, 80}, k.ItemArray.Select(Function(v) CInt(v)).ToArray)
         Assert.Equal(Enumerable.Repeat(ExamFixture.Table, 9), Cklists())
     End Sub
 

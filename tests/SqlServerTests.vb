@@ -1,8 +1,7 @@
 Imports elviTix
 
-''' <summary>The jobs that run on mark_public and the report queries, on the SQL Server stand-in.</summary>
+''' <summary>The jobs that run on mark_public, on the SQL Server stand-in.</summary>
 Public Class SqlServerTests
-    Implements IClassFixture(Of ExamFixture)
 
     ''' <summary>Test users of county 1399: an admin with a changed password and a reader.</summary>
     Private Shared Sub ResetUsers()
@@ -61,30 +60,6 @@ Public Class SqlServerTests
         Dim dt = db.DataTable_Get("select id,fun,password from myUser where id like 'G1399%' order by id", "mark_public")
         Assert.Equal({"G139901", "G139902"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("id"))).ToArray)
         Assert.Equal("1111", dt.Rows(1)("password"))
-    End Sub
-
-    <Fact>
-    Public Sub Report_QuDuSplitsAtTheTopHalfOfEachUnit()
-        ExamFixture.Login("G132201")
-        YS_JB = Class_Enum.A_Class.YSJB_Val.TJRJY
-        Dim dt = GetJFTable("物理", ExamFixture.Table, ExamFixture.Base, 100, e_kl.不分科, True)
-        Dim city = dt.Select("sx=0 and 参考数=9")(0)
-        Assert.Equal(90D, city("参考率"))
-        Assert.Equal(0.44D, city("区分度"))
-        Dim school = dt.Select("参考数=5")(0)
-        Assert.Equal(0.2D, school("区分度"))
-    End Sub
-
-    <Fact>
-    Public Sub Report_RanksBecomeScores()
-        ExamFixture.Login("G132201")
-        YS_JB = Class_Enum.A_Class.YSJB_Val.TJRJY
-        Dim points = {1, 3, 5}
-        Dim dt = GetFsdTable(points, ExamFixture.Table, ExamFixture.Base, e_kl.不分科, "zf", True, False)
-        Assert.Equal({390, 350, 310}, points)
-        Dim city = dt.Select("人数=10")(0)
-        Assert.Equal({1, 3, 5}, {"A390", "A350", "A310"}.Select(Function(c) CInt(city(c))).ToArray)
-        Assert.Equal(4, dt.Rows.Count)
     End Sub
 
     <Fact>

@@ -579,7 +579,8 @@ CREATE OR REPLACE FUNCTION tsql.charindex(text, text) RETURNS integer LANGUAGE s
 CREATE OR REPLACE FUNCTION tsql.quotename(text) RETURNS text LANGUAGE sql IMMUTABLE AS $$ SELECT '[' || replace($1, ']', ']]') || ']' $$;
 CREATE OR REPLACE FUNCTION tsql.getdate() RETURNS timestamp LANGUAGE sql STABLE AS $$ SELECT localtimestamp(3) $$;
 CREATE OR REPLACE FUNCTION tsql.str(float8, integer DEFAULT 10, integer DEFAULT 0) RETURNS varchar LANGUAGE sql IMMUTABLE AS
-  $$ SELECT CASE WHEN length(r) > $2 THEN repeat('*', $2) ELSE lpad(r, $2) END FROM (SELECT round($1::numeric, $3)::text AS r) s $$;
+  $$ SELECT CASE WHEN length(r) > $2 THEN repeat('*', $2) ELSE lpad(r, $2) END
+     FROM (SELECT round($1::numeric, greatest(0, least($3, $2 - length(trunc($1)::text) - 1)))::text AS r) s $$;
 CREATE OR REPLACE FUNCTION tsql.bit_eq(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$ SELECT $1 = ($2 <> 0) $$;
 CREATE OR REPLACE FUNCTION tsql.bit_ne(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$ SELECT $1 <> ($2 <> 0) $$;
 DROP OPERATOR IF EXISTS tsql.+ (text, text);
