@@ -417,19 +417,19 @@ thisGO:
     End Sub
     Private Function Del() As Boolean
         Dim sql As String = "DROP TABLE " & QuoteName(tmpTableName)
-        If db.DataTable_Modify(sql, tmpBaseName) = 0 Then
+        If db.DataTable_Modify(sql, tmpBaseName) <> 0 Then
             sql = "Update stuInfo set CKLIST=REPLACE(CKLIST,'" & tmpTableName.Replace("'", "''") & "','')"
             db.DataTable_Modify(sql, tmpBaseName)
             sql = "Update stuInfo set CKLIST=REPLACE(CKLIST,',,',',')"
             db.DataTable_Modify(sql, tmpBaseName)
             sql = "DELETE FROM KSDJ WHERE ID='" & tmpTableName.Replace("'", "''") & "'"
             db.DataTable_Modify(sql, tmpBaseName)
+            MsgBox("'" & Com_ksmc.Text.Trim & "' 项目已删除。", MsgBoxStyle.Information, "OK")
             Dim dr() As DataRow = ModifyDT.Select("id='" & tmpTableName.Replace("'", "''") & "'")
             If dr.Length > 0 Then
                 ModifyDT.Rows.Remove(dr(0))
             End If
             Butt_del.Enabled = False
-            MsgBox("'" & Com_ksmc.Text.Trim & "' 项目已删除。", MsgBoxStyle.Information, "OK")
         Else : Return False
         End If
 

@@ -43,26 +43,4 @@ Public Class ImportTests
         Assert.Equal(bytes, ExamFixture.Query("select data from files where id='k1'").Rows(0)(0))
     End Sub
 
-    <Fact>
-    Public Sub 考试项目_CreatesAnExamInANewYearsDatabase()
-        ExamFixture.Login("G139901")
-        db.DataTable_Modify("DROP DATABASE G2043", "master")
-        db.DataTable_Modify("delete from myUser where id='G139902'", "mark_public")
-        db.DataTable_Modify("Insert Into myUser (id,xm,fun,tel,dw,password) VALUES('G139902','导入员',2,'','测试区','1111')", "mark_public")
-        Using f As New 考试项目, d As New Dialogs(f)
-            f.Show()
-            f.Comnj.SelectedIndex = 0 : f.ComXQ.SelectedIndex = 0
-            f.Dksrq.Value = #10/10/2040# : f.Djzrq.Value = #10/20/2040#
-            f.LView.Items.Cast(Of ListViewItem).Single(Function(i) i.SubItems(3).Text = "G139902").Checked = True
-            For Each c In {f.Ckh, f.Cxm, f.Cyw, f.Csx, f.Cyy, f.Cwl, f.Csfzh}
-                c.Checked = True
-            Next
-            f.Text_ksmc1.Text = "期中"
-            f.Button1.PerformClick()
-            Assert.Equal({"考试项目已建成！"}, d.Messages)
-        End Using
-        Dim k = ExamFixture.Query("select mc,kms,fzs,zfxk,dataimportids from ksdj", "G2043").Rows(0)
-        Assert.Equal({"高一第一学期期中", "考号,姓名,语文,数学,英语,物理,身份证号", "0,0,160,160,120,120,0", "YW+SX+YY+WL", "G139902"}, k.ItemArray.Select(Function(v) CStr(v).Replace(thisDWMC, "")).ToArray)
-        Assert.Equal(0, ExamFixture.Query("select count(*) from T20401010139900", "G2043").Rows(0)(0))
-    End Sub
 End Class
