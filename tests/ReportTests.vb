@@ -27,7 +27,7 @@ Public Class ReportTests
     End Function
 
     <Fact>
-    Public Sub 分数段_RanksBecomeScores_OtherInputIsRefused()
+    Public Sub 分数段_RanksBecomeScoresOfTheChosenStream_OtherInputIsRefused()
         Using f = Open("TabFSD"), d As New Dialogs(f)
             f.TextVal.Text = "1 3 x"
             f.Butt_FSD_OK.PerformClick()
@@ -39,6 +39,10 @@ Public Class ReportTests
             Assert.Equal({"10", "7", "299.5", "1", "3", "5"}, Cells(Unit(f, "宿迁市"), "人数", "B1C1", "总均", "A390", "A350", "A310"))
             Assert.Equal({"5", "3", "248.0", "0", "0", "0"}, Cells(Unit(f, "宿城中学"), "人数", "B1C1", "总均", "A390", "A350", "A310"))
             Assert.True(f.Butt_fsd_out.Enabled)
+            f.Rad1.PerformClick()
+            f.Butt_FSD_OK.PerformClick()
+            Assert.Equal("295 250 5", f.Lab_hxf.Text)
+            Assert.Equal({"4", "1", "3", "4"}, Cells(Unit(f, "宿迁市"), "人数", "A295", "A250", "A5"))
         End Using
     End Sub
 

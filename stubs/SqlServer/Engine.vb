@@ -438,20 +438,20 @@ Friend Class Session
     ''' <summary>sp_executesql: args(0) the statement, args(1) its parameter list, then their values.</summary>
     Public Sub ExecuteSql(ByVal args As List(Of Arg), ByVal sink As ISink)
         If args.Count = 0 OrElse args(0).Value Is Nothing Then Return
-        Dim inner As New Scope With {.InProc = True}
-        Dim outs = Bind(If(args.Count > 1, CStr(args(1).Value), ""), args, 2, inner)
-        RunIn(CStr(args(0).Value), inner, sink)
-        For Each o In outs
-            o.Value.Value = Coerce(inner.Vars(o.Key).Value, o.Value.Type)
-        Next
+        RunBound(CStr(args(0).Value), If(args.Count > 1, CStr(args(1).Value), ""), args, 2, sink)
     End Sub
 
     Public Sub CallProc(ByVal name As String, ByVal args As List(Of Arg), ByVal sink As ISink)
         Dim r = Read("SELECT params, body FROM tsql.procs WHERE db = current_schema() AND name = $1", P(name.ToLowerInvariant)).Item2
         If r.Count = 0 Then Throw New TsqlError(2812, "Could not find stored procedure '" & name & "'.")
+        RunBound(CStr(r(0)(1)), CStr(r(0)(0)), args, 0, sink)
+    End Sub
+
+    ''' <summary>Runs text with its parameters bound to args, then gives the OUTPUT parameters back.</summary>
+    Private Sub RunBound(ByVal text As String, ByVal defs As String, ByVal args As List(Of Arg), ByVal first As Integer, ByVal sink As ISink)
         Dim inner As New Scope With {.InProc = True}
-        Dim outs = Bind(CStr(r(0)(0)), args, 0, inner)
-        RunIn(CStr(r(0)(1)), inner, sink)
+        Dim outs = Bind(defs, args, first, inner)
+        RunIn(text, inner, sink)
         For Each o In outs
             o.Value.Value = Coerce(inner.Vars(o.Key).Value, o.Value.Type)
         Next
