@@ -174,10 +174,10 @@ Friend Class Session
             Case "varbinary", "binary", "image" : Return v
             Case "char", "nchar", "varchar", "nvarchar", "text", "ntext", "sysname"
                 Dim s = If(TypeOf v Is DateTime, CDate(v).ToString("yyyy-MM-dd HH:mm:ss.fff", inv), Convert.ToString(v, inv))
-                Dim n = If(t.Length > 0, t.Length, If(t.Name.EndsWith("char") AndAlso t.Length = -1 AndAlso Not t.Name.Contains("var"), 1, -1))
+                Dim fixedLength = (t.Name = "char" OrElse t.Name = "nchar")
+                Dim n = If(t.Length > 0, t.Length, If(fixedLength, 1, -1))
                 If n > 0 AndAlso s.Length > n Then s = s.Substring(0, n)
-                If n > 0 AndAlso t.Name.EndsWith("char") AndAlso Not t.Name.Contains("var") Then s = s.PadRight(n)
-                Return s
+                Return If(fixedLength, s.PadRight(n), s)
             Case Else : Return v
         End Select
     End Function
