@@ -89,6 +89,10 @@ Partial Public Class 报表
 #Region "公共选项"
     Private Sub 报表_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         YS_JB = Class_Enum.A_Class.YSJB_Val.TJRJY
+        '范围是本单位代码的长度：县区用户才有本县，学校用户才有本校
+        Rad_xQ.Enabled = thisUserDWID.Length >= Class_Enum.A_Class.YSJB_Val.SRJY
+        Rad_xx.Enabled = thisUserDWID.Length >= Class_Enum.A_Class.YSJB_Val.J4JY
+        TabPagaName = TabC.SelectedTab.Text
         Com_NJ.SelectedIndex = Array.IndexOf(New String() {"G", "C", "X"}, Init.XD)
     End Sub
     Private Sub 报表_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -122,7 +126,11 @@ Partial Public Class 报表
         thisKSXMRow = CType(Com_MC.SelectedItem, DataRowView).Row
         thisTableName = thisKSXMRow("ID").ToString.Trim
         xkName = thisKSXMRow("KMs").ToString.Trim.Split(","c)
-        xkFZ = Array.ConvertAll(thisKSXMRow("FZs").ToString.Trim.Split(","c), Function(fz) CInt(Val(fz)))
+        Dim fzs() As String = thisKSXMRow("FZs").ToString.Trim.Split(","c)
+        ReDim xkFZ(fzs.Length - 1)
+        For i As Integer = 0 To fzs.Length - 1
+            xkFZ(i) = Val(fzs(i))
+        Next
         Dim dw As New DataTable
         dw.Columns.Add("单位")
         dw.Rows.Add(thisKSXMRow("KSDWID").ToString.Trim)
@@ -140,10 +148,10 @@ Partial Public Class 报表
             New SqlClient.SqlParameter("@xd", Com_NJ.Text), New SqlClient.SqlParameter("@dw", thisUserDWID.Substring(0, Math.Min(4, thisUserDWID.Length))))
     End Sub
     Private Sub Rad0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rad0.Click, Rad1.CheckedChanged, Rad2.Click, Rad3.Click
-        thisKL = Math.Max(0, Array.FindIndex(New RadioButton() {Rad0, Rad1, Rad2, Rad3}, Function(r) r.Checked))
+        thisKL = IIf(Rad1.Checked, Init.e_kl.文科, IIf(Rad2.Checked, Init.e_kl.理科, IIf(Rad3.Checked, Init.e_kl.体艺, Init.e_kl.不分科)))
     End Sub
     Private Sub Rad_s_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rad_s.Click, Rad_xQ.Click, Rad_xx.Click
-        YS_JB = If(Rad_s.Checked, Class_Enum.A_Class.YSJB_Val.TJRJY, If(Rad_xQ.Checked, Class_Enum.A_Class.YSJB_Val.SRJY, Class_Enum.A_Class.YSJB_Val.J4JY))
+        YS_JB = IIf(Rad_s.Checked, Class_Enum.A_Class.YSJB_Val.TJRJY, IIf(Rad_xQ.Checked, Class_Enum.A_Class.YSJB_Val.SRJY, Class_Enum.A_Class.YSJB_Val.J4JY))
     End Sub
     Private Sub Check_hwj_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check_hwj.CheckedChanged, G2WL.CheckedChanged
         seleWJ = Check_hwj.Checked
@@ -155,6 +163,10 @@ Partial Public Class 报表
     End Sub
     Private Sub TabC_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabC.SelectedIndexChanged
         TabPagaName = TabC.SelectedTab.Text
+        '换页时清除上一页的结果，导出只写本页确定后的表
+        mainDT = Nothing
+        Grid.DataSource = Nothing
+        Grid2.DataSource = Nothing
         If TabC.SelectedTab Is OUTCJ Then OutTable(GetCXTable("", thisUserDWID, thisTableName, thisBaseName), TabPagaName, 0)
     End Sub
 #End Region
@@ -173,14 +185,22 @@ Partial Public Class 报表
         If dt.Columns.Contains("sx") Then dt.DefaultView.Sort = "sx"
         Grid.DataSource = dt
         For Each c As DataGridViewColumn In Grid.Columns
-            c.Visible = Not {"sx", "no"}.Contains(c.Name.ToLower)
+            Select Case c.Name.ToLower
+                Case "sx", "no"
+                    c.Visible = False
+            End Select
         Next
     End Sub
     ''' <summary>空格分隔的整数；有非数字的项或没有一项时返回 Nothing</summary>
     Private Function ReadNumbers(ByVal text As String) As Integer()
         Dim parts() As String = text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
-        If parts.Length = 0 OrElse Not parts.All(Function(p) IsNumeric(p)) Then Return Nothing
-        Return Array.ConvertAll(parts, Function(p) CInt(p))
+        If parts.Length = 0 Then Return Nothing
+        Dim nums(parts.Length - 1) As Integer
+        For i As Integer = 0 To parts.Length - 1
+            If Not IsNumeric(parts(i)) Then Return Nothing
+            nums(i) = CInt(parts(i))
+        Next
+        Return nums
     End Function
     Private Sub Check_ysw_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check_ysw.CheckedChanged, Check_ysw.Click, Check_ys.Click
         Dim ck As CheckBox = sender
@@ -200,7 +220,8 @@ Partial Public Class 报表
     Private Sub RadYW_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadYW.Click, RadYJ.Click, RadSX.Click, RadSJ.Click, RadYY.Click, RadWL.Click, RadHX.Click, RadSW.Click, RadLS.Click, RadDL.Click, RadZZ.Click
         jfXKName = CType(sender, RadioButton).Text
         Dim k As Integer = Array.IndexOf(xkName, jfXKName)
-        jmfz = If(k = -1, 0, xkFZ(k))
+        jmfz = 0
+        If k > -1 Then jmfz = xkFZ(k)
         Butt_jf_ok.Enabled = jmfz > 0
         If jmfz = 0 Then MsgBox("本次考试没有" & jfXKName & "的卷面分", MsgBoxStyle.Information, "提示")
     End Sub
@@ -208,7 +229,12 @@ Partial Public Class 报表
         ShowGrid(GetJFTable(jfXKName, thisTableName, thisBaseName, jmfz, thisKL, seleWJ), Butt_jf_out)
     End Sub
     Private Sub Butt_JF2_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_JF2_OK.Click
-        ShowGrid(GetJF2Table(xkName.Where(Function(x, i) xkFZ(i) > 0).ToArray, thisTableName, thisBaseName, thisKL, seleWJ), Butt_JF2_OUT)
+        '有卷面分的学科
+        Dim xk As String = ""
+        For i As Integer = 0 To xkName.Length - 1
+            If xkFZ(i) > 0 Then xk &= xkName(i) & ","
+        Next
+        ShowGrid(GetJF2Table(xk.Trim(",").Split(","), thisTableName, thisBaseName, thisKL, seleWJ), Butt_JF2_OUT)
     End Sub
     Private Sub RadWLA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadWLA.Click, RadHXA.Click, RadSWA.Click, RadLSA.Click, RadDLA.Click, RadZZA.Click
         seleKabc = CType(sender, RadioButton).Text
@@ -220,7 +246,8 @@ Partial Public Class 报表
         Lab_abchx.Text = String.Format("划线分 A+:{0} A:{1} B+:{2} B:{3} C:{4}", thisKSXMRow(xk & "AP"), thisKSXMRow(xk & "A"), thisKSXMRow(xk & "BP"), thisKSXMRow(xk & "B"), thisKSXMRow(xk & "C"))
     End Sub
     Private Sub Radwlsw_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radwlsw.Click, Radwlhx.Click, Radlszz.Click, Radlsdl.Click
-        seleKabc2 = String.Join("+", CType(sender, RadioButton).Text.Split("+"c).Select(Function(x) FieldName2(x) & "A"))
+        Dim xk() As String = CType(sender, RadioButton).Text.Split("+"c)
+        seleKabc2 = FieldName2(xk(0)) & "A+" & FieldName2(xk(1)) & "A"
         Butt2_ABC_OK.Enabled = True
     End Sub
     Private Sub Butt2_ABC_OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt2_ABC_OK.Click
@@ -258,12 +285,13 @@ Partial Public Class 报表
     Private Sub Com_cx_xq_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Com_cx_xq.SelectedIndexChanged
         If Com_cx_xq.SelectedIndex = -1 Then Exit Sub
         Dim xq As String = Com_cx_xq.SelectedValue.ToString.Trim
-        CX_thisSelectID = If(thisUserDWID.StartsWith(xq), thisUserDWID, xq)
         Com_cx_xx.DisplayMember = "mc"
         Com_cx_xx.ValueMember = "id"
         Com_cx_xx.DataSource = db.DataTable_Get("select id,mc from dm where xd=@xd and len(id)=6 and id like @xq+'%' and id like @dw+'%' order by sx", "mark_public",
             New SqlClient.SqlParameter("@xd", Com_NJ.Text), New SqlClient.SqlParameter("@xq", xq), New SqlClient.SqlParameter("@dw", thisUserDWID))
         Com_cx_xx.SelectedIndex = -1
+        '不选学校时查询整个县区：绑定学校列表时选中的第一所学校不算
+        CX_thisSelectID = IIf(thisUserDWID.StartsWith(xq), thisUserDWID, xq)
         Butt_cx_ok.Enabled = True
     End Sub
     Private Sub Com_cx_xx_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Com_cx_xx.SelectedIndexChanged
@@ -286,17 +314,32 @@ Partial Public Class 报表
         If dt Is Nothing Then Exit Sub
         If colStart = -1 Then
             colStart = 0
-            While colStart < dt.Columns.Count AndAlso {"sx", "id", "no"}.Contains(dt.Columns(colStart).ColumnName.ToLower)
-                colStart += 1
-            End While
+            For Each c As DataColumn In dt.Columns
+                Select Case c.ColumnName.ToLower
+                    Case "sx", "id", "no"
+                        colStart += 1
+                    Case Else
+                        Exit For
+                End Select
+            Next
         End If
         title = thisKSXMRow("MC").ToString.Trim & title
-        Using sfd As New SaveFileDialog With {.Title = "导出到Excel文件", .Filter = "Excel文件(*.xls)|*.xls|Excel文件(*.xlsx)|*.xlsx", .FileName = title}
-            If sfd.ShowDialog() <> DialogResult.OK Then Exit Sub
-            savePth = sfd.FileName
-        End Using
-        Dim names() As String = dt.Columns.Cast(Of DataColumn).Skip(colStart).Select(Function(c) If(FieldName1(c.ColumnName) = "", c.ColumnName, FieldName1(c.ColumnName))).ToArray
-        OutExec(title, 30, 16, Nothing, 0, Nothing, names, names.Select(Function(n, i) If(i = 0, 16, 0)).ToArray, dt, colStart, savePth)
+        Dim sfd As New SaveFileDialog
+        sfd.Title = "导出到Excel文件"
+        sfd.Filter = "Excel文件(*.xls)|*.xls|Excel文件(*.xlsx)|*.xlsx"
+        sfd.FileName = title
+        savePth = IIf(sfd.ShowDialog() = DialogResult.OK, sfd.FileName, "")
+        sfd.Dispose()
+        If savePth = "" Then Exit Sub
+        '栏目名用中文；第一栏宽16，其余由OutExec均分
+        Dim names(dt.Columns.Count - colStart - 1) As String
+        Dim widths(names.Length - 1) As Integer
+        For i As Integer = 0 To names.Length - 1
+            Dim n As String = dt.Columns(colStart + i).ColumnName
+            names(i) = IIf(FieldName1(n) = "", n, FieldName1(n))
+        Next
+        widths(0) = 16
+        OutExec(title, 30, 16, Nothing, 0, Nothing, names, widths, dt, colStart, savePth)
     End Sub
     Private Sub Butt_fsd_out_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_fsd_out.Click, Butt_jf_out.Click, Butt_JF2_OUT.Click, Butt1_ABC_OUT.Click, Butt2_ABC_OUT.Click, Butt_4A_OUT.Click, Butt_6_out.Click, Butt_ys_out.Click
         OutTable(mainDT, TabPagaName)
@@ -305,7 +348,7 @@ Partial Public Class 报表
     Private Sub Butt_6_mx_out_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_6_mx_out.Click
         Dim hx() As Integer = ReadLines()
         If hx Is Nothing Then Exit Sub
-        Dim scope As String = thisUserDWID.Substring(0, Math.Min(YS_JB, thisUserDWID.Length))
+        Dim scope As String = thisUserDWID.Substring(0, YS_JB)
         Dim dr() As DataRow = Get6Table(hx(0), hx(1) - hx(2), 0, thisTableName, thisBaseName, thisKL, seleWJ).Select("ID='" & scope & "'")
         If dr.Length = 0 OrElse IsDBNull(dr(0)("二本达线")) Then
             MsgBox("没有达线的学生", MsgBoxStyle.Information, "提示")

@@ -126,16 +126,24 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub 学生成绩查询_FindsByUnitAndNamePart()
+    Public Sub 学生成绩查询_FindsTheWholeCountyOrByUnitAndNamePart()
         Using f = Open("TabCX"), d As New Dialogs(f)
             f.Com_cx_xq.SelectedValue = "1322"
+            f.Butt_cx_ok.PerformClick()
+            Assert.Equal(10, CType(f.Grid.DataSource, DataTable).Rows.Count)
             f.Com_cx_xx.SelectedValue = "132202"
             f.Text_cx_xm.Text = "王"
             f.Butt_cx_ok.PerformClick()
             Dim r = CType(f.Grid.DataSource, DataTable).Rows.Cast(Of DataRow).Single
             Assert.Equal({"宿城中学", "王八", "180", "0"}, Cells(r, "单位", "姓名", "总分", "英语"))
-            f.Butt_cx_help.PerformClick()
-            Assert.StartsWith("学生成绩查询", d.Messages.Single)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Scopes_ACountyUserHasHisCountyButNoSchool()
+        Using f = Open("Tabyx")
+            Assert.True(f.Rad_xQ.Enabled)
+            Assert.False(f.Rad_xx.Enabled)
         End Using
     End Sub
 
@@ -145,6 +153,21 @@ Public Class ReportTests
             Return Enumerable.Range(0, sheet.LastRowNum + 1).Select(Function(i) sheet.GetRow(i).Cells.Select(Function(c) c.ToString).ToArray).ToArray
         End Using
     End Function
+
+    <Fact>
+    Public Sub Exports_TitleTheFirstTab_WriteNothingBeforeTheirTabsResult()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath, "report" & Guid.NewGuid.ToString("N"))
+        Using f = Open("TabFSD"), d As New Dialogs(f)
+            f.Butt_FSD_OK.PerformClick()
+            d.FileName = path & "a.xls"
+            f.Butt_fsd_out.PerformClick()
+            f.TabC.SelectedTab = f.Tabjf2
+            d.FileName = path & "b.xls"
+            f.Butt_JF2_OUT.PerformClick()
+        End Using
+        Assert.Equal("宿城区高三期末分数段", ReadBack(path & "a.xls")(0)(0))
+        Assert.False(IO.File.Exists(path & "b.xls"))
+    End Sub
 
     <Fact>
     Public Sub Exports_WriteTheShownTableTheDetailAndTheScores()

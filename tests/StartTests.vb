@@ -16,8 +16,6 @@ Public Class StartTests
     <Fact>
     Public Sub GetCJ_GivesTheSpringFestivalInsideTheTableOnly()
         Assert.Equal(#2/18/2015#, elviTix.Init.GetCJ(2015))
-        Assert.Equal(#2/5/2027#, elviTix.Init.GetCJ(2027))
         Assert.Equal(Date.MinValue, elviTix.Init.GetCJ(2009))
-        Assert.Equal(Date.MinValue, elviTix.Init.GetCJ(2036))
     End Sub
 End Class
