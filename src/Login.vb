@@ -91,7 +91,7 @@ Public Class Login
             Threading.Thread.Sleep(200)
             Dim dy As String = System.Diagnostics.Process.GetCurrentProcess.ProcessName
             Try
-                Call System.Diagnostics.Process.Start("up.exe", PorgID & "/" & dy)
+                Call System.Diagnostics.Process.Start(Application.StartupPath & "\UP.EXE", PorgID & "/" & dy)
             Catch ex As Exception
                 MsgBox("" _
                     & "网络安全阻止了程序部分功能，导致视频传输不稳定。" _
@@ -127,7 +127,7 @@ Public Class Login
     End Sub
     Private Sub WriteReg()
         Dim id As String = thisUserID
-        My.Computer.Registry.CurrentUser.CreateSubKey("CloudLogNane")
+        My.Computer.Registry.CurrentUser.CreateSubKey("CloudLogNane").Close()
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\CloudLogNane", "LogNane", id)
     End Sub
 End Class

@@ -17,7 +17,7 @@ Public Class ModifPass
             MsgBox("个人信息不真实！")
             Return
         End If
-        Dim sql = String.Format("Update myUser set xm='{0}',tel='{1}',password='{2}' where id ='{3}'", Text_xm.Text.Trim.Replace("'", "''"), text_tel.Text.Trim.Replace("'", "''"), Text_pass1.Text.Trim.Replace("'", "''"), id)
+        Dim sql = String.Format("Update myUser set xm='{0}',tel='{1}'" & IIf(Text_pass1.Text.Trim = "", "", ",password='{2}'") & " where id ='{3}'", Text_xm.Text.Trim.Replace("'", "''"), text_tel.Text.Trim.Replace("'", "''"), Text_pass1.Text.Trim.Replace("'", "''"), id)
         If db.DataTable_Modify(sql, "mark_public") Then
             MsgBox("修改成功！,请用新密码重新登录")
             Dispose()

@@ -10,7 +10,7 @@ Public Class OLEDB
 
         Dim strFileName As String
         strFileName = ofd.FileName
-        If strFileName Is Nothing Then Return Nothing
+        If strFileName = "" Then Return Nothing
         ofd.Dispose()
 
         'assume filepath is correct 

@@ -20,15 +20,14 @@ Public Class PUB_SqlDB
     ''' <returns>返回一个数据表(DATATABLE)</returns>
     ''' <remarks></remarks>
     Public Function DataTable_Get(ByVal sql As String, ByVal DataBaseName As String, ByVal ParamArray Paras() As SqlClient.SqlParameter) As DataTable
-        ' The connection opens outside the Try, so a failure to connect throws to the caller. Only
-        ' a SqlException from Fill becomes Nothing, which callers treat as a network or server
-        ' error.
+        ' A SqlException from connecting or from Fill becomes Nothing, which callers treat as a
+        ' network or server error.
         Dim cn As SqlClient.SqlConnection = SCSqlConnection(DataBaseName)
-        cn.Open()
         Dim dt As New DataTable
         Using myAdapter As New SqlClient.SqlDataAdapter(sql, cn)
             myAdapter.SelectCommand.Parameters.AddRange(Paras)
             Try
+                cn.Open()
                 myAdapter.Fill(dt)
             Catch ex As SqlClient.SqlException
                 dt = Nothing
@@ -75,8 +74,8 @@ Public Class PUB_SqlDB
     ''' <remarks></remarks>
     Public Function DataTable_Modify(ByVal SourceTable As DataTable, ByVal TargetName As String, _
                                             ByVal ProcName As String, ByVal DataBaseName As String) As Boolean
+        Dim cn As SqlClient.SqlConnection = SCSqlConnection(DataBaseName)
         Try
-            Dim cn As SqlClient.SqlConnection = SCSqlConnection(DataBaseName)
             cn.Open()
             Dim cmd As SqlClient.SqlCommand = cn.CreateCommand
             cmd.CommandType = CommandType.StoredProcedure
@@ -92,6 +91,7 @@ Public Class PUB_SqlDB
             cn.Close()
             cn.Dispose()
         Catch ex As Exception
+            cn.Dispose()
             MsgBox(ex.ToString)
             Return False
         End Try
@@ -116,6 +116,7 @@ Public Class PUB_SqlDB
         Dim img As Image = Image.FromFile(ImagFileName)
         ' Every image is re-encoded as JPEG, whatever format the file was in.
         img.Save(ms, Imaging.ImageFormat.Jpeg)
+        img.Dispose()
         ms.Flush()
         Dim Bytes() As Byte = ms.ToArray()
         Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FidelName, TableName, DataBaseName)
@@ -136,6 +137,7 @@ Public Class PUB_SqlDB
         Dim ms As New System.IO.MemoryStream
         Dim img As Image = Image.FromFile(ImagFileName)
         img.Save(ms, Imaging.ImageFormat.Jpeg)
+        img.Dispose()
         ms.Flush()
         Dim Bytes() As Byte = ms.ToArray()
         Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FidelName, TableName, DataBaseName)
@@ -158,6 +160,7 @@ Public Class PUB_SqlDB
         ' An empty file gives Bytes(-1), a zero-length array, so an empty value is stored.
         Dim Bytes(MyFileLen - 1) As Byte
         MyFileStream.Read(Bytes, 0, CInt(MyFileLen))
+        MyFileStream.Close()
         Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FidelName, TableName, DataBaseName)
     End Function
     ''' <summary>
@@ -177,6 +180,7 @@ Public Class PUB_SqlDB
         Dim MyFileLen As Long = MyFileStream.Length
         Dim Bytes(MyFileLen - 1) As Byte
         MyFileStream.Read(Bytes, 0, CInt(MyFileLen))
+        MyFileStream.Close()
         Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FidelName, TableName, DataBaseName)
     End Function
 
@@ -234,7 +238,7 @@ Public Class PUB_SqlDB
         ' *A grade columns that scABC fills.
         sql = "Create Table " & QuoteName(TableName) & " ("
         sql &= "ID VARCHAR(20) NOT NULL ,"
-        sql &= "XM VARCHAR(10) NOT NULL ,"
+        sql &= "XM VARCHAR(30) NOT NULL ,"
         sql &= "YW Float ,"
         sql &= "YJ Float ,"
         sql &= "SX Float ,"
@@ -335,7 +339,10 @@ Public Class PUB_SqlDB
             sql &= "SIZE=2mb,"
             sql &= "FILEGROWTH=1MB)"
             '创建数据库
-            DataTable_Modify(sql, "master")
+            If DataTable_Modify(sql, "master") = 0 Then
+                MsgBox("建立数据库失败。", MsgBoxStyle.Information, "提示")
+                Return False
+            End If
             Return True
         Else
             MsgBox("数据库已存在，操作失败。", MsgBoxStyle.Information, "提示")
@@ -435,7 +442,7 @@ Public Class PUB_SqlDB
         ' SFZH is the key ImportsCJ's MERGE matches on, and no primary key is declared. CKLIST
         ' collects score-table names.
         sql &= "SFZH VARCHAR(20) NOT NULL,"
-        sql &= "XM VARCHAR(10) NOT NULL,"
+        sql &= "XM VARCHAR(30) NOT NULL,"
         sql &= "CKLIST VARCHAR(1200),"
         sql &= "PY NVARCHAR(1200),"
         sql &= "QTJL NVARCHAR(1200))"
@@ -541,8 +548,8 @@ Public Class PUB_SqlDB
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function scABC(ByVal TableName As String, ByVal ProcName As String, ByVal DataBaseName As String) As Boolean
+        Dim cn As SqlClient.SqlConnection = SCSqlConnection(DataBaseName)
         Try
-            Dim cn As SqlClient.SqlConnection = SCSqlConnection(DataBaseName)
             cn.Open()
             Dim cmd As SqlClient.SqlCommand = cn.CreateCommand
             cmd.CommandType = CommandType.StoredProcedure
@@ -554,6 +561,7 @@ Public Class PUB_SqlDB
             cn.Close()
             cn.Dispose()
         Catch ex As Exception
+            cn.Dispose()
             MsgBox(ex.ToString)
             Return False
         End Try

@@ -78,8 +78,8 @@ Module Sql_Command
         Dt = Init.db.DataTable_Get(st, DataBaseName)
         Dim n As Integer = Dt.Rows.Count
         For i As Integer = 0 To Md - 1
-            If mc(i) <= n Then
-                mc(i) = Dt.Rows(mc(i) - 1)(0)
+            If n > 0 Then
+                mc(i) = Dt.Rows(IIf(mc(i) <= n, mc(i), n) - 1)(0)
             End If
         Next
     End Sub
@@ -210,7 +210,7 @@ Module Sql_Command
         Dim subsqyl As String = ""
         For i As Integer = 0 To xk.Length - 1
             Dim subas As String = Init.FieldName2(xk(i))
-            subsqyl = subsqyl & ",str(sum(" & subas & ")/(count(case when  " & subas & ">0 then 1 end)+1),5,2) as " & xk(i) & vbCrLf
+            subsqyl = subsqyl & ",str(sum(" & subas & ")/nullif(count(case when  " & subas & ">0 then 1 end),0),5,2) as " & xk(i) & vbCrLf
         Next
         subsqyl = subsqyl & " from " & TableName & " where (1=1)" & vbCrLf
         subsqyl = subsqyl & scG2tj(kl)
@@ -684,7 +684,7 @@ Module Sql_Command
         If kl = Init.e_kl.理科 Then _sql = _sql & " and wl>0 and ty=0 " & IIf(wj, "", "and wj=0 ") & vbCrLf
         If kl = Init.e_kl.体艺 Then _sql = _sql & " and ty=1 " & vbCrLf
         If kl = 0 Then _sql = _sql & " and 1=1 " & vbCrLf
-        _sql = _sql & " order by zf desc"
+        _sql = _sql & " order by " & zf & " desc"
         Dt = Init.db.DataTable_Get(_sql, DataBaseName)
 
         For i As Integer = 0 To Dt.Rows.Count - 1 '添加序号,添加序号后原序号丢失.

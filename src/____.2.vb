@@ -51,6 +51,7 @@ Public Class 考试项目
         Dim m_Dt As DataTable = Nothing
         sql = "select id,xm as 姓名,dw AS 单位,tel AS 电话  from myUser where id like '" & Init.thisUserID.Substring(0, Init.thisUserID.Length - 2) & "%' AND (FUN=2 OR FUN=6)"
         m_Dt = db.DataTable_Get(sql, "MARK_PUBLIC")
+        If m_Dt Is Nothing Then Exit Sub
         For Each m_Dr As DataRow In m_Dt.Rows
             With m_Dr
                 With LView.Items.Add(.Item("姓名")).SubItems
@@ -189,6 +190,7 @@ thisGO:
         If GetXK() = False Then Exit Sub
         If Not checkData() Then Exit Sub
         Call scDataBaseName()
+        If DataBaseName = "" Then Exit Sub
         Select Case db.ExistsDataBase(DataBaseName)
             Case PUB_SqlDB.e_Exists.网络或Sql服务器错误
                 MsgBox("网络或Sql服务器问题，暂时不能操作。")
@@ -332,6 +334,7 @@ thisGO:
     Private Sub Com_ksmc_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Com_ksmc.SelectedIndexChanged
         If Com_ksmc.Tag = 0 Then Exit Sub
         tmpTableName = Com_ksmc.SelectedValue.ToString.Trim
+        tmpXKmc = ModifyDT.Select("id='" & tmpTableName.Replace("'", "''") & "'")(0)("KMs").ToString.Trim.Split(",")
         Dim xkFields As String = ""
         For i As Integer = 0 To tmpXKmc.Length - 1
             xkFields &= FieldName2(tmpXKmc(i)) & " as " & QuoteName(tmpXKmc(i)) & ","
@@ -367,6 +370,7 @@ thisGO:
             Else
                 Lab_del_ok.Text = "状态：数据锁定"
                 Lab_del_ok.Tag = 0
+                If Butt_del.Tag >= 30 Then Butt_del.Enabled = False
             End If
         Catch ex As Exception
         End Try
@@ -375,10 +379,11 @@ thisGO:
     Private Sub Butt_del_Click(sender As Object, e As EventArgs) Handles Butt_del.Click
         Dim sql As String = ""
         If Butt_del.Tag < 30 Then
+            sql = String.Format("INSERT INTO DEL_LOG (DATE1,mac,DW,XM,ADMIN,TABLENAME,KSMC) " &
+                "VALUES('{0}','{1}','{2}','{3}','{4}','{5}','{6}')", thisDate, getIP_Mac,
+                thisDWMC, thisUserName, thisUserName, tmpTableName, Com_ksmc.Text.Trim)
             If Del() Then
-                sql = String.Format("INSERT INTO DEL_LOG (DATE1,mac,DW,XM,ADMIN,TABLENAME,KSMC) " &
-                    "VALUES('{0}','{1}','{2}','{3}','{4}','{5}','{6}')", thisDate, getIP_Mac,
-                    thisDWMC, thisUserName, thisUserName, tmpTableName, Com_ksmc.ToString.Trim)
+                db.DataTable_Modify(sql, "mark_public")
             End If
         Else
             Dim adminId As String = thisUserID.Substring(0, thisUserID.Length - 2) & "01"
@@ -405,10 +410,11 @@ thisGO:
             End If
             Dim thisUser As String = Dt1.Rows(0)(0).ToString.Trim
             If adminName <> thisUser Then
-                If Del() Then
-                    sql = String.Format("INSERT INTO DEL_LOG (DATE1,mac,DW,XM,ADMIN,TABLENAME,KSMC) " &
+                sql = String.Format("INSERT INTO DEL_LOG (DATE1,mac,DW,XM,ADMIN,TABLENAME,KSMC) " &
          "VALUES('{0}','{1}','{2}','{3}','{4}','{5}','{6}')", thisDate, getIP_Mac,
-         thisDWMC, adminName, thisUser, tmpTableName, Com_ksmc.ToString.Trim)
+         thisDWMC, adminName, thisUser, tmpTableName, Com_ksmc.Text.Trim)
+                If Del() Then
+                    db.DataTable_Modify(sql, "mark_public")
                 End If
             Else
                 MsgBox("管理员与您是同一个人，为请安全更换管理员。" & thisUserName, MsgBoxStyle.Information, "提示")

@@ -77,7 +77,7 @@ Public Class 成绩导入
         Return True
     End Function
     Private Sub getKSXMList(ByVal ksDtae As DateTime)
-        Dim strs As String = "Select KMs,FZs,mc,id,date2,DATAIMPORTIDs,len(ksdwid) From ksdj where DataImportIDs like '%" & thisUserID.Replace("'", "''") & "%' and date1<'" & thisDate.Replace("'", "''") & "' and date2>='" & thisDate.Replace("'", "''") & "' order by len(ksdwid)"
+        Dim strs As String = "Select KMs,FZs,mc,id,date2,DATAIMPORTIDs,len(ksdwid) From ksdj where ','+DataImportIDs+',' like '%," & thisUserID.Replace("'", "''") & ",%' and date1<'" & thisDate.Replace("'", "''") & "' and date2>='" & thisDate.Replace("'", "''") & "' order by len(ksdwid)"
         Dim dt As DataTable
         dt = db.DataTable_Get(strs, DataBaseName)
         LView.Items.Clear()
@@ -188,8 +188,8 @@ Public Class 成绩导入
         End If
 
         Dim tn As String = ComSheet.Text
-        ' The open button stays disabled while the worker thread reads the sheet. ShowGrid or the
-        ' exception handler turns it back on.
+        ' The open button stays disabled while the worker thread reads the sheet. ShowGrid, a failed
+        ' field check or the exception handler turns it back on.
         Butt_OpenExcelFile.Enabled = False
 
         Dim mythread As New Thread(AddressOf t_getExcel)
@@ -204,6 +204,7 @@ Public Class 成绩导入
             dt = COledb.GetSheetData(tn)
 
             If CheckDataSourecFieldName(dt) = False Then
+                Me.BeginInvoke(OpenExcelFileEnabled_d, New Object() {Nothing})
                 Exit Sub
             End If
             dt = COledb.GetGroup(tn)
@@ -227,6 +228,7 @@ Public Class 成绩导入
     End Sub
     Private Sub ShowGrid(ByVal dt As DataTable)
         If dt Is Nothing Then
+            Butt_OpenExcelFile.Enabled = True
             Exit Sub
         End If
         Grid.AutoGenerateColumns = False
@@ -321,6 +323,7 @@ Public Class 成绩导入
         ' Grid4.Tag holds the number of duplicate exam-number rows. Any duplicates block the score
         ' check and the upload.
         If Grid4.Tag > 0 Then
+            ImpotOK = False
             MsgBox("错误提示！" & vbCrLf & vbCrLf & _
                 "    选择的Excel文件中存在考号重合问题，" & vbCrLf & vbCrLf & _
             "您必须打开Excel文件手工修正，否则无法" & vbCrLf & vbCrLf & _
@@ -349,7 +352,7 @@ Public Class 成绩导入
                 End If
                 ' The highest value is shown in the third column. After the loop, the grid stays
                 ' sorted by the last checked subject.
-                LView.Items(bj).SubItems(2).Text = Grid.Rows(0).Cells(bj).Value.ToString
+                If Grid.Rows.Count > 0 Then LView.Items(bj).SubItems(2).Text = Grid.Rows(0).Cells(bj).Value.ToString
             End If
         Next
         If ImpotOK Then

@@ -1,5 +1,6 @@
 -- The mark_public database: the users (MyUser) and the unit codes (DM), as PUB_SqlDB's
--- CreateUserTable and CreateDMTable make them. Run by the SQL Server stand-in's script runner:
+-- CreateUserTable and CreateDMTable make them, and the log of deleted exam projects (DEL_LOG)
+-- that 考试项目 writes. Run by the SQL Server stand-in's script runner:
 --   dotnet run --project stubs/SqlServer -- -i src/mark_public.sql
 IF NOT EXISTS (SELECT * FROM sysdatabases WHERE name = 'mark_public') CREATE DATABASE mark_public
 GO
@@ -22,4 +23,14 @@ CREATE TABLE DM (
     MC NVARCHAR(30),
     SX INT,
     XD NVARCHAR(10))
+GO
+IF NOT EXISTS (SELECT * FROM sysobjects WHERE name = 'DEL_LOG')
+CREATE TABLE DEL_LOG (
+    DATE1 Date,
+    MAC VARCHAR(100),
+    DW VARCHAR(30),
+    XM VARCHAR(10),
+    ADMIN VARCHAR(10),
+    TABLENAME VARCHAR(20),
+    KSMC NVARCHAR(30))
 GO

@@ -2,7 +2,7 @@ Imports Microsoft.Office.Interop.Excel
 Imports excel = Microsoft.Office.Interop.Excel
 Imports System.Reflection
 Module pub_Excel
-    Private xlApp As New excel.Application
+    Private xlApp As excel.Application
     ''' <summary>
     ''' 输出excel
     ''' </summary>
@@ -14,6 +14,7 @@ Module pub_Excel
     ''' <param name="ColName">各栏标题内容</param>
 #Region "公用方法"
     Public Sub OutExec(ByVal CmainTit As String, ByVal mainH As Integer, ByVal FontSize As Integer, ByVal Merge(,) As Integer, ByVal MergeRow As Integer, ByVal MergeName() As String, ByVal ColName() As String, ByVal ColW() As Integer, ByVal dt As System.Data.DataTable, ByVal colStart As Integer, ByVal saveFileName As String)
+        xlApp = New excel.Application
         xlApp.Visible = False
         xlApp.DisplayAlerts = False
         Dim xlsheet As Worksheet = xlApp.Workbooks.Add(XlWBATemplate.xlWBATWorksheet).Worksheets(1)
@@ -27,7 +28,8 @@ Module pub_Excel
 
         For i = 0 To ColName.Length - 1
             If ColW(i) = 0 Then
-                Dim maxW As Integer = ColW(i - 1)
+                Dim maxW As Integer = 0
+                If i > 0 Then maxW = ColW(i - 1)
 
                 nowW = CInt((70 - Wleft) / (ColName.Length - i + 1))
                 If nowW < maxW Then nowW = maxW
@@ -55,6 +57,12 @@ Module pub_Excel
         mainTit(xlsheet, CmainTit, c, mainH, FontSize)
         Dim nowr As Integer = IIf(Merge Is Nothing, 2, 3)
         setColWidth(xlsheet, ColName, ColW, nowr)
+        If Not Merge Is Nothing Then
+            For i = 0 To MergeName.Length - 1
+                xlsheet.Cells(Merge(i, 0), Merge(i, 1)) = MergeName(i)
+            Next
+            CellMerge(xlsheet, Merge)
+        End If
         Dim drw As System.Data.DataRow()
         Try
             drw = dt.Select("1=1", "sx")
@@ -134,7 +142,7 @@ Module pub_Excel
         Next
     End Sub
 
-    Private Sub CellMerge(ByVal xlsheet As Worksheet, ByVal cell(,) As Long)
+    Private Sub CellMerge(ByVal xlsheet As Worksheet, ByVal cell(,) As Integer)
         For i = 0 To cell.GetLength(0) - 1
             With xlsheet.Range(xlsheet.Cells(cell(i, 0), cell(i, 1)), xlsheet.Cells(cell(i, 2), cell(i, 3)))
                 .Merge()

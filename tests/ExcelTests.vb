@@ -33,6 +33,8 @@ Public Class ExcelTests
         Dim ole As New OLEDB
         Using d As New Dialogs With {.FileName = path}
             Assert.Equal({"Sheet1$"}, ole.LoadExcel().Rows.Cast(Of DataRow).Select(Function(r) r("TABLE_NAME")))
+            d.FileName = Nothing
+            Assert.Null(ole.LoadExcel())
         End Using
         Dim group = ole.GetGroup("Sheet1$")
         Assert.Equal({"宿迁中学:3", "宿城中学:1"}, group.Rows.Cast(Of DataRow).OrderByDescending(Function(r) r("人数")).Select(Function(r) r("单位") & ":" & r("人数")))
@@ -70,6 +72,38 @@ Public Class ExcelTests
         Dim t = ExamFixture.Query("select zf,wla from " & ExamFixture.Table & " where id='13220102004'").Rows(0)
         Assert.Equal(330.0, t("zf"))
         Assert.Equal(8S, t("wla"))
+    End Sub
+
+    <Fact>
+    Public Sub 成绩导入_ShowsOnlyItsImportersExam_RefusesDuplicates_ReopensAfterAMissingSubject()
+        Dim header = ExamFixture.KMs.Split(","c)
+        Dim row = Function(id As String) New Object() {id, "赵一", 130, 140, 120, 98, 90, Nothing, Nothing, Nothing, Nothing, "321300200801010010"}
+        Dim good = MakeBook("xlsx", header, {row("220101001"), row("220101002")})
+        Dim twice = MakeBook("xlsx", header, {row("220101001"), row("220101001"), row("220101003")})
+        Dim noZZ = MakeBook("xlsx", header.Take(10).Concat({"身份证号"}).ToArray, {row("220101001").Take(10).Concat({"321300200801010010"}).ToArray})
+        Using f As New 成绩导入, d As New Dialogs(f) With {.FileName = good}
+            ExamFixture.Login("G1322")
+            f.Show()
+            f.Comnj.SelectedIndex = 2 : f.ComXQ.SelectedIndex = 0
+            Assert.Equal("高三第一学期暂无未处理考试项目", f.mainTit.Text)
+            ExamFixture.Login("G132202")
+            f.ComXQ.SelectedIndex = 1
+            Assert.Equal("高三第二学期暂无未处理考试项目", f.mainTit.Text)
+            f.ComXQ.SelectedIndex = 0
+            f.Butt_OpenExcelFile.PerformClick()
+            Dialogs.WaitFor(Function() f.Butt_OpenExcelFile.Enabled AndAlso f.Grid.Rows.Count = 2)
+            Assert.Equal("上传数据", f.Butt_ImportCJ.Text)
+            d.FileName = twice
+            f.Butt_OpenExcelFile.PerformClick()
+            Dialogs.WaitFor(Function() f.Butt_OpenExcelFile.Enabled AndAlso f.Grid.Rows.Count = 2 AndAlso d.Messages.Count = 1)
+            f.Butt_ImportCJ.PerformClick()
+            Assert.Equal(2, d.Messages.Count)
+            Assert.All(d.Messages, Sub(m) Assert.Contains("考号重合", m))
+            d.FileName = noZZ
+            f.Butt_OpenExcelFile.PerformClick()
+            Dialogs.WaitFor(Function() f.Butt_OpenExcelFile.Enabled AndAlso d.Messages.Count = 3)
+            Assert.Contains("政治", d.Messages(2))
+        End Using
     End Sub
 
     <Fact>

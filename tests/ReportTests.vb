@@ -41,8 +41,8 @@ Public Class ReportTests
             Assert.True(f.Butt_fsd_out.Enabled)
             f.Rad1.PerformClick()
             f.Butt_FSD_OK.PerformClick()
-            Assert.Equal("295 250 5", f.Lab_hxf.Text)
-            Assert.Equal({"4", "1", "3", "4"}, Cells(Unit(f, "宿迁市"), "人数", "A295", "A250", "A5"))
+            Assert.Equal("295 250 180", f.Lab_hxf.Text)
+            Assert.Equal({"4", "1", "3", "4"}, Cells(Unit(f, "宿迁市"), "人数", "A295", "A250", "A180"))
         End Using
     End Sub
 
@@ -60,11 +60,11 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub 单科均分_DividesBySittersPlusOne()
+    Public Sub 单科均分_DividesBySitters_NoneGivesNoMean()
         Using f = Open("Tabjf2")
             f.Butt_JF2_OK.PerformClick()
-            Assert.Equal({"97.73", "74.62", "0.00"}, Cells(Unit(f, "宿迁市"), "语文", "物理", "政治").Take(2).Concat(Cells(Unit(f, "宿迁中学"), "政治")))
-            Assert.Equal("100.0", Cells(Unit(f, "宿迁中学"), "语文")(0))
+            Assert.Equal({"107.5", "89.54", ""}, Cells(Unit(f, "宿迁市"), "语文", "物理", "政治").Take(2).Concat(Cells(Unit(f, "宿迁中学"), "政治")))
+            Assert.Equal("120.0", Cells(Unit(f, "宿迁中学"), "语文")(0))
         End Using
     End Sub
 
@@ -167,6 +167,19 @@ Public Class ReportTests
         End Using
         Assert.Equal("宿城区高三期末分数段", ReadBack(path & "a.xls")(0)(0))
         Assert.False(IO.File.Exists(path & "b.xls"))
+    End Sub
+
+    <Fact>
+    Public Sub OutExec_WritesTheMergedHeadersAboveTheColumnNames()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath, "merged" & Guid.NewGuid.ToString("N") & ".xlsx")
+        Dim dt As New DataTable
+        dt.Columns.Add("单位") : dt.Columns.Add("A") : dt.Columns.Add("B")
+        dt.Rows.Add("宿迁中学", "1", "2")
+        OutExec("标题", 30, 16, New Integer(,) {{2, 1, 3, 1}, {2, 2, 2, 3}}, 2, {"单位", "人数"}, {"单位", "A", "B"}, {16, 0, 0}, dt, 0, path)
+        Dim rows = ReadBack(path)
+        Assert.Equal({"单位", "人数"}, rows(1))
+        Assert.Equal({"单位", "A", "B"}, rows(2))
+        Assert.Equal({"宿迁中学", "1", "2"}, rows(3))
     End Sub
 
     <Fact>

@@ -28,7 +28,7 @@ Public Class SqlServerTests
     End Sub
 
     <Fact>
-    Public Sub ModifPass_StoresNameTelAndPassword()
+    Public Sub ModifPass_StoresNameTelAndPassword_KeepsThePasswordWhenLeftEmpty()
         ResetUsers()
         Using f As New ModifPass With {.Tag = "读者:13800000001:G139902"}, d As New Dialogs(f)
             f.Show()
@@ -38,6 +38,13 @@ Public Class SqlServerTests
         End Using
         Dim r = db.DataTable_Get("select xm,tel,password from myUser where id='G139902'", "mark_public").Rows(0)
         Assert.Equal({"李读者", "13800000001", "new1"}, r.ItemArray)
+        Using f As New ModifPass With {.Tag = "李读者:13800000001:G139902"}, d As New Dialogs(f)
+            f.Show()
+            f.Text_tel.Text = "13800000009"
+            f.Butt_ok.PerformClick()
+        End Using
+        r = db.DataTable_Get("select tel,password from myUser where id='G139902'", "mark_public").Rows(0)
+        Assert.Equal({"13800000009", "new1"}, r.ItemArray)
     End Sub
 
     <Fact>
