@@ -1,6 +1,59 @@
 Partial Class 报表
     Inherits System.Windows.Forms.Form
 
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents TabC As System.Windows.Forms.TabControl
+    Friend WithEvents TabFSD As System.Windows.Forms.TabPage
+    Friend WithEvents TabJF As System.Windows.Forms.TabPage
+    Friend WithEvents TabABC1 As System.Windows.Forms.TabPage
+    Friend WithEvents Tabby As System.Windows.Forms.TabPage
+    Friend WithEvents Tabyx As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Com_MC As System.Windows.Forms.ComboBox
+    Friend WithEvents Rad3 As System.Windows.Forms.RadioButton
+    Friend WithEvents Rad2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Rad1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Rad0 As System.Windows.Forms.RadioButton
+    Friend WithEvents ComJC As System.Windows.Forms.ComboBox
+    Friend WithEvents Com_NJ As System.Windows.Forms.ComboBox
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents LabFZ As System.Windows.Forms.Label
+    Friend WithEvents LabLM As System.Windows.Forms.Label
+    Friend WithEvents LabDate As System.Windows.Forms.Label
+    Friend WithEvents TabYT As System.Windows.Forms.TabPage
+    Friend WithEvents Grid As System.Windows.Forms.DataGridView
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextVal As System.Windows.Forms.TextBox
+    Friend WithEvents Butt_fsd_out As System.Windows.Forms.Button
+    Friend WithEvents Butt_FSD_OK As System.Windows.Forms.Button
+    Friend WithEvents Butt_jf_out As System.Windows.Forms.Button
+    Friend WithEvents Butt_jf_ok As System.Windows.Forms.Button
+    Friend WithEvents RadDL As System.Windows.Forms.RadioButton
+    Friend WithEvents RadSW As System.Windows.Forms.RadioButton
+    Friend WithEvents RadWL As System.Windows.Forms.RadioButton
+    Friend WithEvents RadSJ As System.Windows.Forms.RadioButton
+    Friend WithEvents RadYJ As System.Windows.Forms.RadioButton
+    Friend WithEvents RadZZ As System.Windows.Forms.RadioButton
+    Friend WithEvents RadLS As System.Windows.Forms.RadioButton
+    Friend WithEvents RadHX As System.Windows.Forms.RadioButton
+    Friend WithEvents RadYY As System.Windows.Forms.RadioButton
+    Friend WithEvents RadSX As System.Windows.Forms.RadioButton
+    Friend WithEvents RadYW As System.Windows.Forms.RadioButton
+    Friend WithEvents Butt1_ABC_OUT As System.Windows.Forms.Button
+    Friend WithEvents Butt1_ABC_OK As System.Windows.Forms.Button
+    Friend WithEvents RadDLA As System.Windows.Forms.RadioButton
+    Friend WithEvents RadSWA As System.Windows.Forms.RadioButton
+    Friend WithEvents RadWLA As System.Windows.Forms.RadioButton
+    Friend WithEvents RadZZA As System.Windows.Forms.RadioButton
+    Friend WithEvents RadLSA As System.Windows.Forms.RadioButton
+    Friend WithEvents RadHXA As System.Windows.Forms.RadioButton
+    Friend WithEvents TabABC2 As System.Windows.Forms.TabPage
+    Friend WithEvents SplitC As System.Windows.Forms.SplitContainer
+    Friend WithEvents TabCX As System.Windows.Forms.TabPage
+    Friend WithEvents Butt2_ABC_OUT As System.Windows.Forms.Button
     Friend WithEvents Butt2_ABC_OK As System.Windows.Forms.Button
     Friend WithEvents Radlsdl As System.Windows.Forms.RadioButton
     Friend WithEvents Radwlhx As System.Windows.Forms.RadioButton
