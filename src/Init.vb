@@ -22,7 +22,7 @@ Public Module Init
     ''' <summary>大市代码字段名称</summary>
     Public DSDM As String = "大市代码"
     ''' <summary>用户登录名</summary>
-    Public tihsUserXQID As String
+    Public thisUserXQID As String
     ''' <summary>用户姓名</summary>
     Public thisUserName As String
     ''' <summary>大市代码长度</summary>
@@ -84,7 +84,7 @@ Public Module Init
     ''' <summary>检查数据源数据表字段是否完整，扩展名"xls，xlsx"</summary>
     ''' <param name="errorInfo">学段无效时，显示错误信息</param>
     ''' <returns>学段有效返回true，否则返回false，errorInfo显示错误信息</returns>
-    Public Function CheckDataSourec(ByVal dt As DataTable, ByVal C1_G3 As String, ByRef errorInfo As String) As Boolean
+    Public Function CheckDataSource(ByVal dt As DataTable, ByVal C1_G3 As String, ByRef errorInfo As String) As Boolean
 
         Dim fieldnames() As String
         Select Case C1_G3

@@ -2,7 +2,7 @@ Imports System.Io
 
 Public Class Login
     Dim CommandPara As String
-    Dim PorgID As String = "MR0204"
+    Dim ProgID As String = "MR0204"
     Private Sub Login_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CommandPara = Command()
         Call ReadReg()
@@ -44,7 +44,7 @@ Public Class Login
             thisUserDWID = id.Substring(1, id.Length - IIf(id.Length > 9, 5, 3))
             thisUserJB = 4 - thisUserDWID.Length / 2 '判断是 小学，初中，高中
             XD = id.Substring(0, 1)
-            tihsUserXQID = id.Substring(1, 2) '提取XX
+            thisUserXQID = id.Substring(1, 2) '提取XX
             DSDM = id.Substring(1, 2) '定界代码前2位默认为XX，即行政区代码
             Call WriteReg()
             BJDMLen = 8
@@ -91,7 +91,7 @@ Public Class Login
             Threading.Thread.Sleep(200)
             Dim dy As String = System.Diagnostics.Process.GetCurrentProcess.ProcessName
             Try
-                Call System.Diagnostics.Process.Start(Application.StartupPath & "\UP.EXE", PorgID & "/" & dy)
+                Call System.Diagnostics.Process.Start(Application.StartupPath & "\UP.EXE", ProgID & "/" & dy)
             Catch ex As Exception
                 MsgBox("" _
                     & "网络安全阻止了程序部分功能，导致视频传输不稳定。" _

@@ -102,45 +102,45 @@ Public Class PUB_SqlDB
     ''' <summary>
     ''' 将图像导入表
     ''' </summary>
-    ''' <param name="ImagFileName">图片文件名称</param>
+    ''' <param name="ImageFileName">图片文件名称</param>
     ''' <param name="KeyFieldName">关键字段名称</param>
     ''' <param name="KeyFieldValue">关键字值</param>
-    ''' <param name="FidelName">照片字段名称</param>
+    ''' <param name="FieldName">照片字段名称</param>
     ''' <param name="TableName">表名称</param>
     ''' <param name="DataBaseName">数据库名称</param>
     ''' <returns>导入是否成功</returns>
     ''' <remarks></remarks>
-    Public Function ImageToTable(ByVal ImagFileName As String, ByVal KeyFieldName As String, ByVal KeyFieldValue As Integer, _
-                                 ByVal FidelName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
+    Public Function ImageToTable(ByVal ImageFileName As String, ByVal KeyFieldName As String, ByVal KeyFieldValue As Integer, _
+                                 ByVal FieldName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
         Dim ms As New System.IO.MemoryStream
-        Dim img As Image = Image.FromFile(ImagFileName)
+        Dim img As Image = Image.FromFile(ImageFileName)
         ' Every image is re-encoded as JPEG, whatever format the file was in.
         img.Save(ms, Imaging.ImageFormat.Jpeg)
         img.Dispose()
         ms.Flush()
         Dim Bytes() As Byte = ms.ToArray()
-        Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FidelName, TableName, DataBaseName)
+        Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FieldName, TableName, DataBaseName)
     End Function
     ''' <summary>
     '''  将图像导入表
     ''' </summary>
-    ''' <param name="ImagFileName">图片文件名称</param>
+    ''' <param name="ImageFileName">图片文件名称</param>
     ''' <param name="KeyFieldName">关键字段名称</param>
     ''' <param name="KeyFieldValue">关键字值</param>
-    ''' <param name="FidelName">照片字段名称</param>
+    ''' <param name="FieldName">照片字段名称</param>
     ''' <param name="TableName">表名称</param>
     ''' <param name="DataBaseName">数据库名称</param>
     ''' <returns>导入是否成功</returns>
     ''' <remarks></remarks>
-    Public Function ImageToTable(ByVal ImagFileName As String, ByVal KeyFieldName As String, ByVal KeyFieldValue As String, _
-                                 ByVal FidelName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
+    Public Function ImageToTable(ByVal ImageFileName As String, ByVal KeyFieldName As String, ByVal KeyFieldValue As String, _
+                                 ByVal FieldName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
         Dim ms As New System.IO.MemoryStream
-        Dim img As Image = Image.FromFile(ImagFileName)
+        Dim img As Image = Image.FromFile(ImageFileName)
         img.Save(ms, Imaging.ImageFormat.Jpeg)
         img.Dispose()
         ms.Flush()
         Dim Bytes() As Byte = ms.ToArray()
-        Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FidelName, TableName, DataBaseName)
+        Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FieldName, TableName, DataBaseName)
     End Function
     ''' <summary>
     ''' 将文件导入数据库,可以是任何文件
@@ -148,20 +148,20 @@ Public Class PUB_SqlDB
     ''' <param name="FileName">文件名称</param>
     ''' <param name="KeyFieldName">关键字段</param>
     ''' <param name="KeyFieldValue">关键字段值</param>
-    ''' <param name="FidelName">文件字段名称</param>
+    ''' <param name="FieldName">文件字段名称</param>
     ''' <param name="TableName">表名</param>
     ''' <param name="DataBaseName">数据库名</param>
     ''' <returns>成功否</returns>
     ''' <remarks></remarks>
     Public Function FileToTable(ByVal FileName As String, ByVal KeyFieldName As String, ByVal KeyFieldValue As String, _
-                                 ByVal FidelName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
+                                 ByVal FieldName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
         Dim MyFileStream As New System.IO.FileStream(FileName, IO.FileMode.Open, IO.FileAccess.Read)
         Dim MyFileLen As Long = MyFileStream.Length
         ' An empty file gives Bytes(-1), a zero-length array, so an empty value is stored.
         Dim Bytes(MyFileLen - 1) As Byte
         MyFileStream.Read(Bytes, 0, CInt(MyFileLen))
         MyFileStream.Close()
-        Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FidelName, TableName, DataBaseName)
+        Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FieldName, TableName, DataBaseName)
     End Function
     ''' <summary>
     ''' 将文件导入数据库,可以是任何文件
@@ -169,19 +169,19 @@ Public Class PUB_SqlDB
     ''' <param name="FileName">文件名称</param>
     ''' <param name="KeyFieldName">关键字段</param>
     ''' <param name="KeyFieldValue">关键字段值</param>
-    ''' <param name="FidelName">文件字段名称</param>
+    ''' <param name="FieldName">文件字段名称</param>
     ''' <param name="TableName">表名</param>
     ''' <param name="DataBaseName">数据库名</param>
     ''' <returns>成功否</returns>
     ''' <remarks></remarks>
     Public Function FileToTable(ByVal FileName As String, ByVal KeyFieldName As String, ByVal KeyFieldValue As Integer, _
-                                 ByVal FidelName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
+                                 ByVal FieldName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
         Dim MyFileStream As New System.IO.FileStream(FileName, IO.FileMode.Open, IO.FileAccess.Read)
         Dim MyFileLen As Long = MyFileStream.Length
         Dim Bytes(MyFileLen - 1) As Byte
         MyFileStream.Read(Bytes, 0, CInt(MyFileLen))
         MyFileStream.Close()
-        Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FidelName, TableName, DataBaseName)
+        Return BytesToTable(Bytes, KeyFieldName, KeyFieldValue, FieldName, TableName, DataBaseName)
     End Function
 
 
@@ -290,7 +290,7 @@ Public Class PUB_SqlDB
     ''' <param name="DataBaseName">数据库名称</param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function CreatDB_TABLE_PORC(ByVal DataBaseName As String) As Boolean
+    Public Function CreateDB_TABLE_PROC(ByVal DataBaseName As String) As Boolean
         ' AndAlso stops at the first step that returns False, so an existing database leaves
         ' everything untouched. The results of creating the procedures are not checked, and True
         ' follows once these three steps succeed.
@@ -298,8 +298,8 @@ Public Class PUB_SqlDB
             AndAlso CreateStuInfoTable(DataBaseName) _
             AndAlso CreateKSXMTable(DataBaseName) Then
             '创建一批存储过程
-            CreatPorcABC(DataBaseName)
-            CreatPorcTableToSql(DataBaseName)
+            CreateProcABC(DataBaseName)
+            CreateProcTableToSql(DataBaseName)
 
             Return True
         Else
@@ -572,11 +572,11 @@ Public Class PUB_SqlDB
     ''' Opening gives up after 10 seconds. Each call returns a new, unopened connection that the
     ''' caller must open and close.
     ''' </summary>
-    Private Function SCSqlConnection(ByVal DataBaseNamd As String) As SqlClient.SqlConnection
+    Private Function SCSqlConnection(ByVal DataBaseName As String) As SqlClient.SqlConnection
         Dim cn As New SqlClient.SqlConnection
         cn.ConnectionString = String.Format( _
             "Data Source={0};Initial Catalog={1};User ID={2};PWD={3};Connect Timeout=10", _
-            ServerName, DataBaseNamd, SqlUserName, SqlUserPassWord)
+            ServerName, DataBaseName, SqlUserName, SqlUserPassWord)
         Return cn
     End Function
 
@@ -588,12 +588,12 @@ Public Class PUB_SqlDB
     End Function
 
     Private Function BytesToTable(ByVal Bytes() As Byte, ByVal KeyFieldName As String, ByVal KeyFieldValue As String, _
-                                 ByVal FidelName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
+                                 ByVal FieldName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
         Dim cn As SqlClient.SqlConnection = SCSqlConnection(DataBaseName)
         cn.Open()
         ' Table and column names are spliced in through QuoteName, and the key value goes as a
         ' parameter.
-        Dim sql As String = String.Format("Update {0} set {1}=(@img) where {2}=@key", QuoteName(TableName), QuoteName(FidelName), QuoteName(KeyFieldName))
+        Dim sql As String = String.Format("Update {0} set {1}=(@img) where {2}=@key", QuoteName(TableName), QuoteName(FieldName), QuoteName(KeyFieldName))
         Dim cm As SqlClient.SqlCommand
         Dim RSt As Boolean
         Try
@@ -611,11 +611,11 @@ Public Class PUB_SqlDB
         Return RSt
     End Function
     Private Function BytesToTable(ByVal Bytes() As Byte, ByVal KeyFieldName As String, ByVal KeyFieldValue As Integer, _
-                                 ByVal FidelName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
+                                 ByVal FieldName As String, ByVal TableName As String, ByVal DataBaseName As String) As Boolean
         Dim cn As SqlClient.SqlConnection = SCSqlConnection(DataBaseName)
         cn.Open()
         ' The integer key is written straight into the SQL text, with no @key parameter.
-        Dim sql As String = String.Format("Update {0} set {1}=(@img) where {2}={3}", QuoteName(TableName), QuoteName(FidelName), QuoteName(KeyFieldName), KeyFieldValue)
+        Dim sql As String = String.Format("Update {0} set {1}=(@img) where {2}={3}", QuoteName(TableName), QuoteName(FieldName), QuoteName(KeyFieldName), KeyFieldValue)
         Dim cm As SqlClient.SqlCommand
         Dim RSt As Boolean
         Try
@@ -678,7 +678,7 @@ Public Class PUB_SqlDB
     ''' <param name="DataBaseName"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function CreatPorcTableToSql(ByVal DataBaseName As String) As Boolean
+    Public Function CreateProcTableToSql(ByVal DataBaseName As String) As Boolean
         ' Each step below runs even when the one before it failed, because DataTable_Modify turns
         ' a SqlException into a return of 0 instead of throwing.
         Dim sql As String = ""
@@ -774,7 +774,7 @@ Public Class PUB_SqlDB
         sql &= "        'WHEN NOT MATCHED BY TARGET AND (B.SFZH IS NOT NULL) AND (LEN(b.sfzh)>15)  THEN INSERT (SFZH,XM,CKLIST) VALUES(b.sfzh,b.xm,@tn);'    -- 源表有，目标表没有，插入 " & vbCrLf
         sql &= "     exec sp_executesql @sql,N'@tn varchar(20)',@tn=@TableName;" & vbCrLf
         ' Grade bands are recomputed after every import, so scABC must already exist in the
-        ' database. CreatDB_TABLE_PORC creates it before this procedure.
+        ' database. CreateDB_TABLE_PROC creates it before this procedure.
         sql &= "     exec scabc @TableName"
 
         ' CREATE PROCEDURE affects no rows, so ExecuteNonQuery returns -1 when it succeeds.
@@ -788,7 +788,7 @@ Public Class PUB_SqlDB
     ''' 创建一个过程，完成A,B,C值转换
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub CreatPorcABC(ByVal DataBaseName As String)
+    Public Sub CreateProcABC(ByVal DataBaseName As String)
         Dim sql As String = ""
         sql &= "IF  EXISTS (SELECT * FROM sys.types st JOIN sys.schemas ss ON st.schema_id = ss.schema_id WHERE st.name = N'SELE_K_MC' AND ss.name = N'dbo')  DROP TYPE SELE_K_MC"
         DataTable_Modify(sql, DataBaseName)
@@ -886,7 +886,7 @@ Public Class PUB_SqlDB
         sql &= "             exec(@sql)  " & vbCrLf
         sql &= "            set @i=@i+1  " & vbCrLf
         sql &= "         End             " & vbCrLf
-        '创建过程，PorcABC
+        '创建过程，ProcABC
         DataTable_Modify(sql, DataBaseName)
 
     End Sub

@@ -73,7 +73,7 @@ Module Sql_Command
 
         st &= scG2tj(kl)
 
-        st = st & " and id like '" & Init.tihsUserXQID & "%'" '如果是校区用户仅使用校区内数据,因为此函数在checkpoints中调用,checkpoints中是本校成绩,否则是全县成绩,而checkpoints中是是本校成绩,反会造成不准.
+        st = st & " and id like '" & Init.thisUserXQID & "%'" '如果是校区用户仅使用校区内数据,因为此函数在checkpoints中调用,checkpoints中是本校成绩,否则是全县成绩,而checkpoints中是是本校成绩,反会造成不准.
         st = st & " order by zf desc"
         Dt = Init.db.DataTable_Get(st, DataBaseName)
         Dim n As Integer = Dt.Rows.Count
@@ -152,22 +152,22 @@ Module Sql_Command
         Dim lhf As Single = jmfz * 0.7
         Dim jgf As Single = jmfz * 0.6
         Dim dff As Single = jmfz * 0.4
-        Dim subsqyl As String = ""
-        subsqyl = subsqyl & ",count(case when  " & xk & ">0 then 1 end) as 参考数" & vbCrLf
-        subsqyl = subsqyl & ",1.0 as 参考率" & vbCrLf
-        subsqyl = subsqyl & ",max(" & xk & ") as 最高分" & vbCrLf
-        subsqyl = subsqyl & ",min(case when " & xk & ">0 then " & xk & " end) as 最低分" & vbCrLf
-        subsqyl = subsqyl & ",str(avg(case when " & xk & ">0 then " & xk & " end),5,2) as 均分" & vbCrLf
-        subsqyl = subsqyl & ",count(case when " & xk & ">" & yxf & " then 1 end)*1.0 as 优秀率" & vbCrLf
-        subsqyl = subsqyl & ",count(case when " & xk & ">" & lhf & " then 1 end)*1.0  as 良好率" & vbCrLf
-        subsqyl = subsqyl & ",count(case when " & xk & ">" & jgf & " then 1 end)*1.0  as 及格率" & vbCrLf
-        subsqyl = subsqyl & ",count(case when " & xk & "<" & dff & " and " & xk & ">0 then 1 end)*1.0  as 低分率" & vbCrLf
-        subsqyl = subsqyl & ",str(avg(case when " & xk & ">0 then " & xk & " end)/" & jmfz & ",5,2) as 难度" & vbCrLf
-        subsqyl = subsqyl & ",str(stdev(case when " & xk & ">0 then " & xk & " end),5,2) as 标准差 " & vbCrLf
-        subsqyl = subsqyl & ",0.00 as 区分度" & vbCrLf
-        subsqyl = subsqyl & " From " & TableName & " where (1=1)"
-        subsqyl = subsqyl & scG2tj(kl)
-        Return subsqyl
+        Dim subsql As String = ""
+        subsql = subsql & ",count(case when  " & xk & ">0 then 1 end) as 参考数" & vbCrLf
+        subsql = subsql & ",1.0 as 参考率" & vbCrLf
+        subsql = subsql & ",max(" & xk & ") as 最高分" & vbCrLf
+        subsql = subsql & ",min(case when " & xk & ">0 then " & xk & " end) as 最低分" & vbCrLf
+        subsql = subsql & ",str(avg(case when " & xk & ">0 then " & xk & " end),5,2) as 均分" & vbCrLf
+        subsql = subsql & ",count(case when " & xk & ">" & yxf & " then 1 end)*1.0 as 优秀率" & vbCrLf
+        subsql = subsql & ",count(case when " & xk & ">" & lhf & " then 1 end)*1.0  as 良好率" & vbCrLf
+        subsql = subsql & ",count(case when " & xk & ">" & jgf & " then 1 end)*1.0  as 及格率" & vbCrLf
+        subsql = subsql & ",count(case when " & xk & "<" & dff & " and " & xk & ">0 then 1 end)*1.0  as 低分率" & vbCrLf
+        subsql = subsql & ",str(avg(case when " & xk & ">0 then " & xk & " end)/" & jmfz & ",5,2) as 难度" & vbCrLf
+        subsql = subsql & ",str(stdev(case when " & xk & ">0 then " & xk & " end),5,2) as 标准差 " & vbCrLf
+        subsql = subsql & ",0.00 as 区分度" & vbCrLf
+        subsql = subsql & " From " & TableName & " where (1=1)"
+        subsql = subsql & scG2tj(kl)
+        Return subsql
     End Function
     '取结果分析2表
     Public Function GetJF2Table(xk() As String, TableName As String, DataBaseName As String, kl As Init.e_kl, wj As Boolean) As DataTable
@@ -207,14 +207,14 @@ Module Sql_Command
         Return str
     End Function
     Private Function subJF2Sql(xk() As String, TableName As String, kl As Init.e_kl) As String
-        Dim subsqyl As String = ""
+        Dim subsql As String = ""
         For i As Integer = 0 To xk.Length - 1
             Dim subas As String = Init.FieldName2(xk(i))
-            subsqyl = subsqyl & ",str(sum(" & subas & ")/nullif(count(case when  " & subas & ">0 then 1 end),0),5,2) as " & xk(i) & vbCrLf
+            subsql = subsql & ",str(sum(" & subas & ")/nullif(count(case when  " & subas & ">0 then 1 end),0),5,2) as " & xk(i) & vbCrLf
         Next
-        subsqyl = subsqyl & " from " & TableName & " where (1=1)" & vbCrLf
-        subsqyl = subsqyl & scG2tj(kl)
-        Return subsqyl
+        subsql = subsql & " from " & TableName & " where (1=1)" & vbCrLf
+        subsql = subsql & scG2tj(kl)
+        Return subsql
     End Function
     Private Sub GetQFD(ByRef dt As DataTable, tablName As String, dataBaseName As String, xk As String, jmfz As Integer, Optional kl As Init.e_kl = 0)
         If dt Is Nothing Then Exit Sub
@@ -232,7 +232,7 @@ Module Sql_Command
                 stsql = stsql & " and ty=1" & vbCrLf
             End If
 
-            stsql = stsql & " and id like '" & Init.tihsUserXQID & "%'" '如果是校区用户仅使用校区内数据,因为此函数在checkpoints中调用,checkpoints中是本校成绩,否则是全县成绩,而checkpoints(本系列中是jputchecks)中是是本校成绩,反会造成不准.
+            stsql = stsql & " and id like '" & Init.thisUserXQID & "%'" '如果是校区用户仅使用校区内数据,因为此函数在checkpoints中调用,checkpoints中是本校成绩,否则是全县成绩,而checkpoints(本系列中是jputchecks)中是是本校成绩,反会造成不准.
             stsql = stsql & "order by " & xk & " desc) as a"
             Dim qdt As DataTable = Init.db.DataTable_Get(stsql, dataBaseName)
             If qdt Is Nothing Then Exit Sub
@@ -248,7 +248,7 @@ Module Sql_Command
             ElseIf kl = Init.e_kl.体艺 Then
                 stsql = stsql & " and ty=1" & vbCrLf
             End If
-            stsql = stsql & " and id like '" & Init.tihsUserXQID & "%'" '如果是校区用户仅使用校区内数据,因为此函数在checkpoints中调用,checkpoints中是本校成绩,否则是全县成绩,而checkpoints中是是本校成绩,反会造成不准.
+            stsql = stsql & " and id like '" & Init.thisUserXQID & "%'" '如果是校区用户仅使用校区内数据,因为此函数在checkpoints中调用,checkpoints中是本校成绩,否则是全县成绩,而checkpoints中是是本校成绩,反会造成不准.
             Dim ob As Object = Init.db.DataTable_Get(stsql, dataBaseName).Rows(0)(0)
             If ob Is DBNull.Value Then Continue For
             dr("区分度") = CInt(200 * ob / jmfz) / 100
@@ -294,21 +294,21 @@ Module Sql_Command
     End Function
     '结果分析ABC统计语句
     Private Function subABC1Sql(xk As String, TableName As String) As String
-        Dim subsqyl As String = ""
-        subsqyl = subsqyl & ",sum(case when " & xk & "<=32 then 1 end) as 选科" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "<=32 then 1 end)/count(*),5,2) as 选科率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "=1 then 1 end) as AP" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "=1 then 1 end)/sum(case when " & xk & "<=32 then 1 end),5,2) as 达AP率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "<=2 then 1 end) as A" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "<=2 then 1 end)/sum(case when " & xk & "<=32 then 1 end),5,2) as 达A率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "<=4 then 1 end) as BP" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "<=4 then 1 end)/sum(case when " & xk & "<=32 then 1 end),5,2) as 达BP率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "<=8 then 1 end) as B" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "<=8 then 1 end)/sum(case when " & xk & "<=32 then 1 end),5,2) as 达B率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "<=16 then 1 end) as C" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "<=16 then 1 end)/sum(case when " & xk & "<=32 then 1 end),5,2) as 达C率" & vbCrLf
-        subsqyl = subsqyl & " From " & TableName & " where (1=1)"
-        Return subsqyl
+        Dim subsql As String = ""
+        subsql = subsql & ",sum(case when " & xk & "<=32 then 1 end) as 选科" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "<=32 then 1 end)/count(*),5,2) as 选科率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "=1 then 1 end) as AP" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "=1 then 1 end)/sum(case when " & xk & "<=32 then 1 end),5,2) as 达AP率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "<=2 then 1 end) as A" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "<=2 then 1 end)/sum(case when " & xk & "<=32 then 1 end),5,2) as 达A率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "<=4 then 1 end) as BP" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "<=4 then 1 end)/sum(case when " & xk & "<=32 then 1 end),5,2) as 达BP率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "<=8 then 1 end) as B" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "<=8 then 1 end)/sum(case when " & xk & "<=32 then 1 end),5,2) as 达B率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "<=16 then 1 end) as C" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "<=16 then 1 end)/sum(case when " & xk & "<=32 then 1 end),5,2) as 达C率" & vbCrLf
+        subsql = subsql & " From " & TableName & " where (1=1)"
+        Return subsql
     End Function
 
     '取结果分析2ABC表
@@ -354,23 +354,23 @@ Module Sql_Command
     End Function
     '结果分析ABC统计语句
     Private Function subABC2Sql(xk As String, TableName As String) As String
-        Dim subsqyl As String = ""
-        subsqyl = subsqyl & ",sum(case when " & xk & "<=64 then 1 end) as 选科" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "<=64 then 1 end)/count(*),5,2) as 选科率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "=2 then 1 end) as A加" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "=2 then 1 end)/(sum(case when " & xk & "<=64 then 1 end)),5,2) as A加率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "<=4 then 1 end) as 达A" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "<=4 then 1 end)/sum(case when " & xk & "<=64 then 1 end),5,2) as 达A率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "<=8 then 1 end) as 达B加" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "<=8 then 1 end)/sum(case when " & xk & "<=64 then 1 end),5,2) as 达BP率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "<=16 then 1 end) as 达B" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "<=16 then 1 end)/sum(case when " & xk & "<=64 then 1 end),5,2) as 达B率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "<=32 then 1 end) as 达C" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "<=32 then 1 end)/sum(case when " & xk & "<=64 then 1 end),5,2) as 达C率" & vbCrLf
-        subsqyl = subsqyl & ",sum(case when " & xk & "=24 then 1 end) as 恰1B1C" & vbCrLf
-        subsqyl = subsqyl & ",str(100.0*sum(case when " & xk & "=24 then 1 end)/sum(case when " & xk & "<=64 then 1 end),5,2) as 恰1B1C率" & vbCrLf
-        subsqyl = subsqyl & " From " & TableName & " where "
-        Return subsqyl
+        Dim subsql As String = ""
+        subsql = subsql & ",sum(case when " & xk & "<=64 then 1 end) as 选科" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "<=64 then 1 end)/count(*),5,2) as 选科率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "=2 then 1 end) as A加" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "=2 then 1 end)/(sum(case when " & xk & "<=64 then 1 end)),5,2) as A加率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "<=4 then 1 end) as 达A" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "<=4 then 1 end)/sum(case when " & xk & "<=64 then 1 end),5,2) as 达A率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "<=8 then 1 end) as 达B加" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "<=8 then 1 end)/sum(case when " & xk & "<=64 then 1 end),5,2) as 达BP率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "<=16 then 1 end) as 达B" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "<=16 then 1 end)/sum(case when " & xk & "<=64 then 1 end),5,2) as 达B率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "<=32 then 1 end) as 达C" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "<=32 then 1 end)/sum(case when " & xk & "<=64 then 1 end),5,2) as 达C率" & vbCrLf
+        subsql = subsql & ",sum(case when " & xk & "=24 then 1 end) as 恰1B1C" & vbCrLf
+        subsql = subsql & ",str(100.0*sum(case when " & xk & "=24 then 1 end)/sum(case when " & xk & "<=64 then 1 end),5,2) as 恰1B1C率" & vbCrLf
+        subsql = subsql & " From " & TableName & " where "
+        Return subsql
     End Function
     Public Function Get1ATable(TableName As String, DataBaseName As String) As DataTable
         Dim st As String = ""
@@ -390,69 +390,69 @@ Module Sql_Command
     End Function
     Private Function sc_1A_Sql_ALL(TableName As String) As String
         Dim st As String = ""
-        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.tihsUserXQID & "' As ID, '" & Init.tihsUserXQID & "' As 单位") & vbCrLf
+        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.thisUserXQID & "' As ID, '" & Init.thisUserXQID & "' As 单位") & vbCrLf
         st = st & sub1ASql()
         st = st & String.Format("From {0} ", TableName)
-        st = st & " where id like '" & Init.tihsUserXQID & "%'"
+        st = st & " where id like '" & Init.thisUserXQID & "%'"
         st = st & "Union --并" & vbCrLf
         st = st & String.Format("Select 10 as sx,1 as No, left(id,4) As id, left(id,4) As 单位") & vbCrLf
         st = st & sub1ASql()
         st = st & String.Format("From {0} ", TableName)
-        st = st & " where id like '" & Init.tihsUserXQID & "%'"
+        st = st & " where id like '" & Init.thisUserXQID & "%'"
         st = st & "Group By Left(id,4)" & vbCrLf
 
         st = st & "Union --并" & vbCrLf
         st = st & String.Format("Select 50 as sx,1 as No, left(id,6) As id, left(id,6) As 单位")
         st = st & vbCrLf & sub1ASql()
         st = st & String.Format("From {0} where (wj=0 or wj is null) ", TableName)
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
         st = st & "Group By Left(id,6)" & vbCrLf
 
         Return st
     End Function
     Private Function sc_1A_Sql_XQ(TableName As String) As String
         Dim st As String = ""
-        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.tihsUserXQID & "' As id, '" & Init.tihsUserXQID & "' As 单位") & vbCrLf
+        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.thisUserXQID & "' As id, '" & Init.thisUserXQID & "' As 单位") & vbCrLf
         st = st & sub1ASql()
         st = st & String.Format("From {0} ", TableName)
-        st = st & " where id like '" & Init.tihsUserXQID & "%'"
+        st = st & " where id like '" & Init.thisUserXQID & "%'"
         st = st & "Union --并" & vbCrLf
         st = st & String.Format("Select 10 as sx,1 as No, '" & Init.thisUserDWID & "' As id, '" & Init.thisUserDWID & "' As 单位") & vbCrLf
         st = st & sub1ASql()
         st = st & String.Format("From {0} where id like '{1}%'", TableName, Init.thisUserDWID)
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
         st = st & "Union --并" & vbCrLf
         st = st & String.Format("Select 50 as sx,1 as No, left(id,6) As id, left(id,6) As 单位")
         st = st & vbCrLf & sub1ASql()
         st = st & String.Format("From {0} where (id like '{1}%') and (wj=0 or wj is null) ", TableName, Init.thisUserDWID)
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
         st = st & "Group By Left(id,6)" & vbCrLf
         Return st
     End Function
     Private Function sc_1A_Sql_XX(TableName As String) As String
         Dim st As String = ""
-        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.tihsUserXQID & "' As id, '" & Init.tihsUserXQID & "' As 单位") & vbCrLf
+        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.thisUserXQID & "' As id, '" & Init.thisUserXQID & "' As 单位") & vbCrLf
         st = st & sub1ASql()
         st = st & String.Format("From {0} ", TableName)
-        st = st & " where id like '" & Init.tihsUserXQID & "%'"
+        st = st & " where id like '" & Init.thisUserXQID & "%'"
         st = st & " Union --并" & vbCrLf
 
         st = st & String.Format("Select 10 as sx,1 as No, '" & Init.thisUserDWID.Substring(0, 4) & "' As id, '" & Init.thisUserDWID.Substring(0, 4) & "' As 单位") & vbCrLf
         st = st & sub1ASql()
         st = st & String.Format("From {0} where  id like '{1}%'", TableName, Init.thisUserDWID.Substring(0, 4))
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
         st = st & " Union --并" & vbCrLf
 
         st = st & String.Format("Select 50 as sx,1 as No, '" & Init.thisUserDWID & "' As id, '" & Init.thisUserDWID & "' As 单位") & vbCrLf
         st = st & sub1ASql()
         st = st & String.Format("From {0} where (id like '{1}%') and (wj=0 or wj is null) ", TableName, Init.thisUserDWID)
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
         st = st & " Union --并" & vbCrLf
 
         st = st & String.Format("Select 100 as sx,1 as No, left(id," & Init.BJDMLen & ") As id, left(id," & Init.BJDMLen & ") As 单位")
         st = st & vbCrLf & sub1ASql()
         st = st & String.Format("From {0} where (id like '{1}%') and (wj=0 or wj is null) ", TableName, Init.thisUserDWID)
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
         st = st & "Group By Left(id," & Init.BJDMLen & ")" & vbCrLf
         Return st
     End Function
@@ -490,69 +490,69 @@ Module Sql_Command
     End Function
     Private Function sc_4A_Sql_ALL(TableName As String) As String
         Dim st As String = ""
-        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.tihsUserXQID & "' As ID, '" & Init.tihsUserXQID & "' As 单位") & vbCrLf
+        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.thisUserXQID & "' As ID, '" & Init.thisUserXQID & "' As 单位") & vbCrLf
         st = st & sub4ASql()
         st = st & String.Format("From {0} ", TableName)
-        st = st & " where id like '" & Init.tihsUserXQID & "%'"
+        st = st & " where id like '" & Init.thisUserXQID & "%'"
         st = st & "Union --并" & vbCrLf
         st = st & String.Format("Select 10 as sx,1 as No, left(id,4) As id, left(id,4) As 单位") & vbCrLf
         st = st & sub4ASql()
         st = st & String.Format("From {0} ", TableName)
-        st = st & " where id like '" & Init.tihsUserXQID & "%'"
+        st = st & " where id like '" & Init.thisUserXQID & "%'"
         st = st & "Group By Left(id,4)" & vbCrLf
 
         st = st & "Union --并" & vbCrLf
         st = st & String.Format("Select 50 as sx,1 as No, left(id,6) As id, left(id,6) As 单位")
         st = st & vbCrLf & sub4ASql()
         st = st & String.Format("From {0} where (wj=0 or wj is null) ", TableName)
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
         st = st & "Group By Left(id,6)" & vbCrLf
 
         Return st
     End Function
     Private Function sc_4A_Sql_XQ(TableName As String) As String
         Dim st As String = ""
-        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.tihsUserXQID & "' As id, '" & Init.tihsUserXQID & "' As 单位") & vbCrLf
+        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.thisUserXQID & "' As id, '" & Init.thisUserXQID & "' As 单位") & vbCrLf
         st = st & sub4ASql()
         st = st & String.Format("From {0} ", TableName)
-        st = st & " where id like '" & Init.tihsUserXQID & "%'"
+        st = st & " where id like '" & Init.thisUserXQID & "%'"
         st = st & "Union --并" & vbCrLf
         st = st & String.Format("Select 10 as sx,1 as No, '" & Init.thisUserDWID & "' As id, '" & Init.thisUserDWID & "' As 单位") & vbCrLf
         st = st & sub4ASql()
         st = st & String.Format("From {0} where id like '{1}%'", TableName, Init.thisUserDWID)
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
         st = st & "Union --并" & vbCrLf
         st = st & String.Format("Select 50 as sx,1 as No, left(id,6) As id, left(id,6) As 单位")
         st = st & vbCrLf & sub4ASql()
         st = st & String.Format("From {0} where (id like '{1}%') and (wj=0 or wj is null) ", TableName, Init.thisUserDWID)
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
         st = st & "Group By Left(id,6)" & vbCrLf
         Return st
     End Function
     Private Function sc_4A_Sql_XX(TableName As String) As String
         Dim st As String = ""
-        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.tihsUserXQID & "' As id, '" & Init.tihsUserXQID & "' As 单位") & vbCrLf
+        st = st & String.Format("Select 0 as sx,1 as No, '" & Init.thisUserXQID & "' As id, '" & Init.thisUserXQID & "' As 单位") & vbCrLf
         st = st & sub4ASql()
         st = st & String.Format("From {0} ", TableName)
-        st = st & " where id like '" & Init.tihsUserXQID & "%'"
+        st = st & " where id like '" & Init.thisUserXQID & "%'"
 
         st = st & " Union --并" & vbCrLf
         st = st & String.Format("Select 10 as sx,1 as No, '" & Init.thisUserDWID.Substring(0, 4) & "' As id, '" & Init.thisUserDWID.Substring(0, 4) & "' As 单位") & vbCrLf
         st = st & sub4ASql()
         st = st & String.Format("From {0} where  id like '{1}%'", TableName, Init.thisUserDWID.Substring(0, 4))
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
 
         st = st & " Union --并" & vbCrLf
         st = st & String.Format("Select 50 as sx,1 as No, '" & Init.thisUserDWID & "' As id, '" & Init.thisUserDWID & "' As 单位") & vbCrLf
         st = st & sub4ASql()
         st = st & String.Format("From {0} where (id like '{1}%') and (wj=0 or wj is null) ", TableName, Init.thisUserDWID)
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
 
         st = st & " Union --并" & vbCrLf
         st = st & String.Format("Select 100 as sx,1 as No, left(id," & Init.BJDMLen & ") As id, left(id," & Init.BJDMLen & ") As 单位") & vbCrLf
         st = st & sub4ASql()
         st = st & String.Format("From {0} where (id like '{1}%') and (wj=0 or wj is null) ", TableName, Init.thisUserDWID)
-        st = st & " and id like '" & Init.tihsUserXQID & "%'"
+        st = st & " and id like '" & Init.thisUserXQID & "%'"
         st = st & "Group By Left(id," & Init.BJDMLen & ")" & vbCrLf
         Return st
     End Function
@@ -659,7 +659,7 @@ Module Sql_Command
                 _cndtion = " and ty=1  "
         End Select
 
-        gl = gl & " and id like '" & Init.tihsUserXQID & "%'" '如果是校区用户仅使用校区内数据,因为此函数在pointsTeacher中调用,pointsTeacher中是本校成绩,否则是全县成绩,而start4_15中是是本校成绩,反会造成不准.
+        gl = gl & " and id like '" & Init.thisUserXQID & "%'" '如果是校区用户仅使用校区内数据,因为此函数在pointsTeacher中调用,pointsTeacher中是本校成绩,否则是全县成绩,而start4_15中是是本校成绩,反会造成不准.
         gl = gl & _cndtion & " order by " & zf & " desc) as a"
         Dim Dt As DataTable
         Dt = Init.db.DataTable_Get(gl, DataBaseName)

@@ -2,7 +2,7 @@ Public Class UserGL
     Dim selectID As String
     Dim DelTS As String
     Dim RePassTS As String
-    Dim delItme As ListViewItem
+    Dim delItem As ListViewItem
     Dim index As Integer = 0
     Dim XD As String
 
@@ -76,7 +76,7 @@ Public Class UserGL
         Butt_Del.Enabled = True
         Butt_RePassWord.Enabled = True
 
-        delItme = e.Item
+        delItem = e.Item
     End Sub
 
     Private Sub Butt_Del_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Butt_Del.Click
@@ -88,7 +88,7 @@ Public Class UserGL
             Exit Sub
         End If
         MsgBox("已删除！", MsgBoxStyle.Information)
-        LView.Items.Remove(delItme)
+        LView.Items.Remove(delItem)
 
         Butt_Del.Enabled = False
         Butt_RePassWord.Enabled = False

@@ -53,7 +53,7 @@ Module pub_Excel
         Next
 
         Dim pg = IIf(Merge Is Nothing, "$1:$2", "$1:$3")
-        PagaSet(xlsheet, IIf(Wleft + W > 70, 2, 1), pg)
+        PageSet(xlsheet, IIf(Wleft + W > 70, 2, 1), pg)
         mainTit(xlsheet, CmainTit, c, mainH, FontSize)
         Dim nowr As Integer = IIf(Merge Is Nothing, 2, 3)
         setColWidth(xlsheet, ColName, ColW, nowr)
@@ -93,7 +93,7 @@ Module pub_Excel
     End Sub
 #End Region
 #Region "私有方法"
-    Private Sub PagaSet(ByVal xlsheet As Worksheet, ByVal vh As Long, ByVal FixR As String)
+    Private Sub PageSet(ByVal xlsheet As Worksheet, ByVal vh As Long, ByVal FixR As String)
         xlsheet.PageSetup.LeftMargin = xlApp.CentimetersToPoints(1)
         xlsheet.PageSetup.RightMargin = xlApp.CentimetersToPoints(1)
         xlsheet.PageSetup.TopMargin = xlApp.CentimetersToPoints(2)

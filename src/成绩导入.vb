@@ -7,7 +7,7 @@ Public Class 成绩导入
     Dim JMFZs() As Integer
     Dim DataBaseName As String
     Dim TableName As String
-    Dim ImpotOK As Boolean = False
+    Dim ImportOK As Boolean = False
 
     Dim COledb As New OLEDB
     Dim filefull As String = ""
@@ -76,7 +76,7 @@ Public Class 成绩导入
         End If
         Return True
     End Function
-    Private Sub getKSXMList(ByVal ksDtae As DateTime)
+    Private Sub getKSXMList(ByVal ksDate As DateTime)
         Dim strs As String = "Select KMs,FZs,mc,id,date2,DATAIMPORTIDs,len(ksdwid) From ksdj where ','+DataImportIDs+',' like '%," & thisUserID.Replace("'", "''") & ",%' and date1<'" & thisDate.Replace("'", "''") & "' and date2>='" & thisDate.Replace("'", "''") & "' order by len(ksdwid)"
         Dim dt As DataTable
         dt = db.DataTable_Get(strs, DataBaseName)
@@ -203,7 +203,7 @@ Public Class 成绩导入
 
             dt = COledb.GetSheetData(tn)
 
-            If CheckDataSourecFieldName(dt) = False Then
+            If CheckDataSourceFieldName(dt) = False Then
                 Me.BeginInvoke(OpenExcelFileEnabled_d, New Object() {Nothing})
                 Exit Sub
             End If
@@ -294,7 +294,7 @@ Public Class 成绩导入
     Private Sub OpenExcelFileEnabled(ByVal d As DataTable)
         Butt_OpenExcelFile.Enabled = True
     End Sub
-    Private Function CheckDataSourecFieldName(ByVal dt As DataTable) As Boolean
+    Private Function CheckDataSourceFieldName(ByVal dt As DataTable) As Boolean
 
         Dim m As String = "您提供的数据中没有发现以下字段：" & vbCrLf & vbCrLf
         Dim k As Integer = 1
@@ -323,7 +323,7 @@ Public Class 成绩导入
         ' Grid4.Tag holds the number of duplicate exam-number rows. Any duplicates block the score
         ' check and the upload.
         If Grid4.Tag > 0 Then
-            ImpotOK = False
+            ImportOK = False
             MsgBox("错误提示！" & vbCrLf & vbCrLf & _
                 "    选择的Excel文件中存在考号重合问题，" & vbCrLf & vbCrLf & _
             "您必须打开Excel文件手工修正，否则无法" & vbCrLf & vbCrLf & _
@@ -331,7 +331,7 @@ Public Class 成绩导入
             "    具体重号参见‘重号记录表’", MsgBoxStyle.Information, "")
             Exit Sub
         End If
-        ImpotOK = True
+        ImportOK = True
 
         For Each column As String In XKMCs
             Dim bj As String = Init.FieldName2(column)
@@ -348,14 +348,14 @@ Public Class 成绩导入
                     cj = 0
                 End Try
                 If cj > maxv Then
-                    ImpotOK = False
+                    ImportOK = False
                 End If
                 ' The highest value is shown in the third column. After the loop, the grid stays
                 ' sorted by the last checked subject.
                 If Grid.Rows.Count > 0 Then LView.Items(bj).SubItems(2).Text = Grid.Rows(0).Cells(bj).Value.ToString
             End If
         Next
-        If ImpotOK Then
+        If ImportOK Then
             ' The button becomes the upload action only after a full pass finds no score above its
             ' maximum. Otherwise a click reruns getMax.
             Butt_ImportCJ.Text = "上传数据"
@@ -384,7 +384,7 @@ Public Class 成绩导入
         End If
     End Sub
     Private Sub Butt_ImportCJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_ImportCJ.Click
-        If ImpotOK Then
+        If ImportOK Then
             If db.DataTable_Modify(mainDT, TableName, "ImportsCJ", DataBaseName) Then
                 ' scABC runs only after DataTable_Modify reports success.
                 If db.scABC(TableName, "scabc", DataBaseName) Then

@@ -30,7 +30,7 @@ Partial Public Class 报表
     Dim jfXKName As String = ""
     Dim seleKabc As String = ""
     Dim seleKabc2 As String = ""
-    Dim TabPagaName As String = ""
+    Dim TabPageName As String = ""
     ''' <summary>
     ''' These integers start at 0 until assigned. Integer division (\) by any of them while it is
     ''' still 0 throws DivideByZeroException.
@@ -92,7 +92,7 @@ Partial Public Class 报表
         '范围是本单位代码的长度：县区用户才有本县，学校用户才有本校
         Rad_xQ.Enabled = thisUserDWID.Length >= Class_Enum.A_Class.YSJB_Val.SRJY
         Rad_xx.Enabled = thisUserDWID.Length >= Class_Enum.A_Class.YSJB_Val.J4JY
-        TabPagaName = TabC.SelectedTab.Text
+        TabPageName = TabC.SelectedTab.Text
         Com_NJ.SelectedIndex = Array.IndexOf(New String() {"G", "C", "X"}, Init.XD)
     End Sub
     Private Sub 报表_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -159,15 +159,15 @@ Partial Public Class 报表
     End Sub
     Private Sub Com_dsq_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Com_dsq.SelectedIndexChanged
         Dim dt As DataTable = db.DataTable_Get("select id from dm where mc=@mc and len(id)=2", "mark_public", New SqlClient.SqlParameter("@mc", Com_dsq.Text))
-        If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then tihsUserXQID = dt.Rows(0)(0).ToString.Trim
+        If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then thisUserXQID = dt.Rows(0)(0).ToString.Trim
     End Sub
     Private Sub TabC_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabC.SelectedIndexChanged
-        TabPagaName = TabC.SelectedTab.Text
+        TabPageName = TabC.SelectedTab.Text
         '换页时清除上一页的结果，导出只写本页确定后的表
         mainDT = Nothing
         Grid.DataSource = Nothing
         Grid2.DataSource = Nothing
-        If TabC.SelectedTab Is OUTCJ Then OutTable(GetCXTable("", thisUserDWID, thisTableName, thisBaseName), TabPagaName, 0)
+        If TabC.SelectedTab Is OUTCJ Then OutTable(GetCXTable("", thisUserDWID, thisTableName, thisBaseName), TabPageName, 0)
     End Sub
 #End Region
 
@@ -342,7 +342,7 @@ Partial Public Class 报表
         OutExec(title, 30, 16, Nothing, 0, Nothing, names, widths, dt, colStart, savePth)
     End Sub
     Private Sub Butt_fsd_out_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_fsd_out.Click, Butt_jf_out.Click, Butt_JF2_OUT.Click, Butt1_ABC_OUT.Click, Butt2_ABC_OUT.Click, Butt_4A_OUT.Click, Butt_6_out.Click, Butt_ys_out.Click
-        OutTable(mainDT, TabPagaName)
+        OutTable(mainDT, TabPageName)
     End Sub
     ''' <summary>达线明细表：总分达到二本线减边缘分的学生（一本、二本达线生和边缘生），按总分排名</summary>
     Private Sub Butt_6_mx_out_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Butt_6_mx_out.Click

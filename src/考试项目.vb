@@ -196,7 +196,7 @@ thisGO:
                 MsgBox("网络或Sql服务器问题，暂时不能操作。")
                 Exit Sub
             Case PUB_SqlDB.e_Exists.不存在
-                If Not db.CreatDB_TABLE_PORC(DataBaseName) Then
+                If Not db.CreateDB_TABLE_PROC(DataBaseName) Then
                     Exit Sub
                 End If
         End Select

@@ -21,7 +21,7 @@ Public Class ExamFixture
         db.DataTable_Modify("delete from dm where xd='高中' and id in ('13','1322','132201','132202')", "mark_public")
         db.DataTable_Modify("insert into dm (id,mc,sx,xd) values ('13','宿迁市',0,'高中'),('1322','宿城区',10,'高中'),('132201','宿迁中学',50,'高中'),('132202','宿城中学',51,'高中')", "mark_public")
         db.DataTable_Modify("DROP DATABASE " & Base, "master")
-        Assert.True(db.CreatDB_TABLE_PORC(Base))
+        Assert.True(db.CreateDB_TABLE_PROC(Base))
         Assert.Equal(1, db.DataTable_Modify("Insert Into ksdj (ID,MC,KMs,FZs,DATE1,DATE2,DATAIMPORTIDs,KSDWID,ZFXK) VALUES('" & Table &
             "','宿城区高三期末','" & KMs & "','0,0,150,150,150,100,100,100,100,100,100,0','2096-12-01','2096-12-31','G132202','1322','YW+SX+YY')", Base))
         Assert.True(db.CreateCJTable(Table, Base))
@@ -34,7 +34,7 @@ Public Class ExamFixture
         thisUserDWID = id.Substring(1, id.Length - IIf(id.Length > 9, 5, 3))
         thisUserJB = 4 - thisUserDWID.Length / 2
         XD = id.Substring(0, 1)
-        tihsUserXQID = id.Substring(1, 2)
+        thisUserXQID = id.Substring(1, 2)
         DSDM = id.Substring(1, 2)
         BJDMLen = If(id.StartsWith("C"), 10, 8)
         thisDate = "2096-12-15"
