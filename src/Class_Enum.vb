@@ -2,9 +2,9 @@ Public Class Class_Enum
     Public Class A_Class
         ''' <summary>优生分析的范围，值为单位代码的长度：本市 2，本县 4，本校 6</summary>
         Public Enum YSJB_Val
-            TJRJY = 2
-            SRJY = 4
-            J4JY = 6
+            本市 = 2
+            本县 = 4
+            本校 = 6
         End Enum
     End Class
 End Class

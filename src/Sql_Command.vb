@@ -1,6 +1,6 @@
 Module Sql_Command
 
-    Public YS_JB As Integer = Class_Enum.A_Class.YSJB_Val.TJRJY
+    Public YS_JB As Integer = Class_Enum.A_Class.YSJB_Val.本市
     '取分数段表
     Public Function GetFsdTable(Points() As Integer, TableName As String, DataBaseName As String, kl As Init.e_kl, ysw As String, wj As Boolean, d1b1c As Boolean) As DataTable
         '参数：要按学校主管部门用户分析的分数段起始值
@@ -13,19 +13,19 @@ Module Sql_Command
 
         Dim PointsSql As String = sc_fsd_sql(Points, TableName, kl, ysw, d1b1c) '分数引导子句
         Select Case YS_JB
-            Case Class_Enum.A_Class.YSJB_Val.TJRJY '2
+            Case Class_Enum.A_Class.YSJB_Val.本市 '2
                 st &= sc_fsd_Sql_ALL(Init.thisUserDWID.Substring(0, 2), PointsSql, 2, True) & " Union " & vbCrLf
                 st &= sc_fsd_Sql_ALL(Init.thisUserDWID.Substring(0, 2), PointsSql, 4, True) & " Union " & vbCrLf
                 st = st & sc_fsd_Sql_ALL(Init.thisUserDWID.Substring(0, 2), PointsSql, 6, wj)
                 Dt = Init.db.DataTable_Get(st, DataBaseName)
                 dmTOmc(Dt)
-            Case Class_Enum.A_Class.YSJB_Val.SRJY '4
+            Case Class_Enum.A_Class.YSJB_Val.本县 '4
                 st &= sc_fsd_Sql_ALL(Init.thisUserDWID.Substring(0, 2), PointsSql, 2, True) & " Union " & vbCrLf
                 st &= sc_fsd_Sql_ALL(Init.thisUserDWID.Substring(0, 4), PointsSql, 4, True) & " Union " & vbCrLf
                 st = st & sc_fsd_Sql_ALL(Init.thisUserDWID.Substring(0, 4), PointsSql, 6, wj)
                 Dt = Init.db.DataTable_Get(st, DataBaseName)
                 dmTOmc(Dt)
-            Case Class_Enum.A_Class.YSJB_Val.J4JY '6
+            Case Class_Enum.A_Class.YSJB_Val.本校 '6
                 st &= sc_fsd_Sql_ALL(Init.thisUserDWID.Substring(0, 2), PointsSql, 2, True) & " Union " & vbCrLf
                 st &= sc_fsd_Sql_ALL(Init.thisUserDWID.Substring(0, 4), PointsSql, 4, True) & " Union " & vbCrLf
                 st &= sc_fsd_Sql_ALL(Init.thisUserDWID, PointsSql, 6, wj) & " Union " & vbCrLf
@@ -91,17 +91,17 @@ Module Sql_Command
         xk = Init.FieldName2(xk)
         Dim subxk As String = subJFSql(xk, jmfz, TableName, kl)
         Select Case YS_JB
-            Case Class_Enum.A_Class.YSJB_Val.TJRJY '2
+            Case Class_Enum.A_Class.YSJB_Val.本市 '2
                 st &= sc_JF_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 2, True) & " Union " & vbCrLf
                 st &= sc_JF_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 4, True) & " Union " & vbCrLf
                 st &= sc_JF_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 6, wj)
 
-            Case Class_Enum.A_Class.YSJB_Val.SRJY '4
+            Case Class_Enum.A_Class.YSJB_Val.本县 '4
                 st &= sc_JF_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 2, True) & " Union " & vbCrLf
                 st &= sc_JF_ALL(Init.thisUserDWID.Substring(0, 4), subxk, 4, True) & " Union " & vbCrLf
                 st &= sc_JF_ALL(Init.thisUserDWID.Substring(0, 4), subxk, 6, wj)
 
-            Case Class_Enum.A_Class.YSJB_Val.J4JY '6
+            Case Class_Enum.A_Class.YSJB_Val.本校 '6
                 st &= sc_JF_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 2, True) & " Union " & vbCrLf
                 st &= sc_JF_ALL(Init.thisUserDWID.Substring(0, 4), subxk, 4, True) & " Union " & vbCrLf
                 st &= sc_JF_ALL(Init.thisUserDWID, subxk, 6, wj) & " Union " & vbCrLf
@@ -174,17 +174,17 @@ Module Sql_Command
         Dim st As String = ""
         Dim subxk As String = subJF2Sql(xk, TableName, kl)
         Select Case YS_JB
-            Case Class_Enum.A_Class.YSJB_Val.TJRJY '2
+            Case Class_Enum.A_Class.YSJB_Val.本市 '2
                 st = st & sc_JF2_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 2, True) & " Union " & vbCrLf
                 st = st & sc_JF2_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 4, True) & " Union " & vbCrLf
                 st = st & sc_JF2_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 6, wj)
 
-            Case Class_Enum.A_Class.YSJB_Val.SRJY '4
+            Case Class_Enum.A_Class.YSJB_Val.本县 '4
                 st = st & sc_JF2_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 2, True) & " Union " & vbCrLf
                 st = st & sc_JF2_ALL(Init.thisUserDWID.Substring(0, 4), subxk, 4, True) & " Union " & vbCrLf
                 st = st & sc_JF2_ALL(Init.thisUserDWID.Substring(0, 4), subxk, 6, wj)
 
-            Case Class_Enum.A_Class.YSJB_Val.J4JY '6
+            Case Class_Enum.A_Class.YSJB_Val.本校 '6
                 st = st & sc_JF2_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 2, True) & " Union " & vbCrLf
                 st = st & sc_JF2_ALL(Init.thisUserDWID.Substring(0, 4), subxk, 4, True) & " Union " & vbCrLf
                 st = st & sc_JF2_ALL(Init.thisUserDWID, subxk, 6, wj) & " Union " & vbCrLf
@@ -259,17 +259,17 @@ Module Sql_Command
         xk = Init.FieldName2(xk) & "A"
         Dim subxk As String = subABC1Sql(xk, TableName)
         Select Case YS_JB
-            Case Class_Enum.A_Class.YSJB_Val.TJRJY '2
+            Case Class_Enum.A_Class.YSJB_Val.本市 '2
                 st &= sc_ABC1_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 2, True) & " Union " & vbCrLf
                 st &= sc_ABC1_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 4, True) & " Union " & vbCrLf
                 st &= sc_ABC1_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 6, wj)
 
-            Case Class_Enum.A_Class.YSJB_Val.SRJY '4
+            Case Class_Enum.A_Class.YSJB_Val.本县 '4
                 st &= sc_ABC1_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 2, True) & " Union " & vbCrLf
                 st &= sc_ABC1_ALL(Init.thisUserDWID.Substring(0, 4), subxk, 4, True) & " Union " & vbCrLf
                 st &= sc_ABC1_ALL(Init.thisUserDWID.Substring(0, 4), subxk, 6, wj)
 
-            Case Class_Enum.A_Class.YSJB_Val.J4JY '6
+            Case Class_Enum.A_Class.YSJB_Val.本校 '6
                 st &= sc_ABC1_ALL(Init.thisUserDWID.Substring(0, 2), subxk, 2, True) & " Union " & vbCrLf
                 st &= sc_ABC1_ALL(Init.thisUserDWID.Substring(0, 4), subxk, 4, True) & " Union " & vbCrLf
                 st &= sc_ABC1_ALL(Init.thisUserDWID, subxk, 6, wj) & " Union " & vbCrLf
@@ -316,17 +316,17 @@ Module Sql_Command
         Dim st As String = ""
         Dim subC2 As String = subABC2Sql(XK, TableName)
         Select Case YS_JB
-            Case Class_Enum.A_Class.YSJB_Val.TJRJY '2
+            Case Class_Enum.A_Class.YSJB_Val.本市 '2
                 st &= sc_ABC2_ALL(Init.thisUserDWID.Substring(0, 2), subC2, 2, True) & " Union " & vbCrLf
                 st &= sc_ABC2_ALL(Init.thisUserDWID.Substring(0, 2), subC2, 4, True) & " Union " & vbCrLf
                 st &= sc_ABC2_ALL(Init.thisUserDWID.Substring(0, 2), subC2, 6, wj)
 
-            Case Class_Enum.A_Class.YSJB_Val.SRJY '4
+            Case Class_Enum.A_Class.YSJB_Val.本县 '4
                 st &= sc_ABC2_ALL(Init.thisUserDWID.Substring(0, 2), subC2, 2, True) & " Union " & vbCrLf
                 st &= sc_ABC2_ALL(Init.thisUserDWID.Substring(0, 4), subC2, 4, True) & " Union " & vbCrLf
                 st &= sc_ABC2_ALL(Init.thisUserDWID.Substring(0, 4), subC2, 6, wj)
 
-            Case Class_Enum.A_Class.YSJB_Val.J4JY '6
+            Case Class_Enum.A_Class.YSJB_Val.本校 '6
                 st &= sc_ABC2_ALL(Init.thisUserDWID.Substring(0, 2), subC2, 2, True) & " Union " & vbCrLf
                 st &= sc_ABC2_ALL(Init.thisUserDWID.Substring(0, 4), subC2, 4, True) & " Union " & vbCrLf
                 st &= sc_ABC2_ALL(Init.thisUserDWID, subC2, 6, wj) & " Union " & vbCrLf
@@ -375,11 +375,11 @@ Module Sql_Command
     Public Function Get1ATable(TableName As String, DataBaseName As String) As DataTable
         Dim st As String = ""
         Select Case YS_JB
-            Case Class_Enum.A_Class.YSJB_Val.TJRJY '2
+            Case Class_Enum.A_Class.YSJB_Val.本市 '2
                 st = sc_1A_Sql_ALL(TableName)
-            Case Class_Enum.A_Class.YSJB_Val.SRJY '4
+            Case Class_Enum.A_Class.YSJB_Val.本县 '4
                 st = sc_1A_Sql_XQ(TableName)
-            Case Class_Enum.A_Class.YSJB_Val.J4JY '6
+            Case Class_Enum.A_Class.YSJB_Val.本校 '6
                 st = sc_1A_Sql_XX(TableName)
 
         End Select
@@ -476,11 +476,11 @@ Module Sql_Command
     Public Function Get4ATable(TableName As String, DataBaseName As String) As DataTable
         Dim st As String = ""
         Select Case YS_JB
-            Case Class_Enum.A_Class.YSJB_Val.TJRJY '2
+            Case Class_Enum.A_Class.YSJB_Val.本市 '2
                 st = sc_4A_Sql_ALL(TableName)
-            Case Class_Enum.A_Class.YSJB_Val.SRJY '4
+            Case Class_Enum.A_Class.YSJB_Val.本县 '4
                 st = sc_4A_Sql_XQ(TableName)
-            Case Class_Enum.A_Class.YSJB_Val.J4JY '6
+            Case Class_Enum.A_Class.YSJB_Val.本校 '6
                 st = sc_4A_Sql_XX(TableName)
         End Select
         Dim Dt As DataTable
@@ -580,15 +580,15 @@ Module Sql_Command
         Dim st As String = ""
         Dim sub6 As String = sub6sql(hxf1, hxf2, byf, kl, TableName)
         Select Case YS_JB
-            Case Class_Enum.A_Class.YSJB_Val.TJRJY '2
+            Case Class_Enum.A_Class.YSJB_Val.本市 '2
                 st = st & sc_6_Sql_ALL(Init.thisUserDWID.Substring(0, 2), sub6, 2, True) & " Union " & vbCrLf
                 st = st & sc_6_Sql_ALL(Init.thisUserDWID.Substring(0, 2), sub6, 4, True) & " Union " & vbCrLf
                 st = st & sc_6_Sql_ALL(Init.thisUserDWID.Substring(0, 2), sub6, 6, wj)
-            Case Class_Enum.A_Class.YSJB_Val.SRJY '4
+            Case Class_Enum.A_Class.YSJB_Val.本县 '4
                 st = st & sc_6_Sql_ALL(Init.thisUserDWID.Substring(0, 2), sub6, 2, True) & " Union " & vbCrLf
                 st = st & sc_6_Sql_ALL(Init.thisUserDWID.Substring(0, 4), sub6, 4, True) & " Union " & vbCrLf
                 st = st & sc_6_Sql_ALL(Init.thisUserDWID.Substring(0, 4), sub6, 6, wj)
-            Case Class_Enum.A_Class.YSJB_Val.J4JY '6
+            Case Class_Enum.A_Class.YSJB_Val.本校 '6
                 st = st & sc_6_Sql_ALL(Init.thisUserDWID.Substring(0, 2), sub6, 2, True) & " Union " & vbCrLf
                 st = st & sc_6_Sql_ALL(Init.thisUserDWID.Substring(0, 4), sub6, 4, True) & " Union " & vbCrLf
                 st = st & sc_6_Sql_ALL(Init.thisUserDWID, sub6, 6, wj) & " Union " & vbCrLf
@@ -691,7 +691,7 @@ Module Sql_Command
             Dt.Rows(i)("序号") = i + 1
         Next
         dmTOmc(Dt)
-        If ys_jb = Class_Enum.A_Class.YSJB_Val.J4JY Then
+        If ys_jb = Class_Enum.A_Class.YSJB_Val.本校 Then
             _sql = "select substring(id," & IIf(Init.XD = "C", 9, 7) & ",2)+'班' as 单位,count(*) AS RS from " & TableName & " where " & zf & ">=" & fz & " " & _cndtion & " and id like '" & Init.thisUserDWID.Substring(0, ys_jb) & "%' group by substring(id," & IIf(Init.XD = "C", 9, 7) & ",2)"
             GroupDT = Init.db.DataTable_Get(_sql, DataBaseName)
         Else

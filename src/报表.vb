@@ -88,10 +88,10 @@ Partial Public Class 报表
     End Sub
 #Region "公共选项"
     Private Sub 报表_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        YS_JB = Class_Enum.A_Class.YSJB_Val.TJRJY
+        YS_JB = Class_Enum.A_Class.YSJB_Val.本市
         '范围是本单位代码的长度：县区用户才有本县，学校用户才有本校
-        Rad_xQ.Enabled = thisUserDWID.Length >= Class_Enum.A_Class.YSJB_Val.SRJY
-        Rad_xx.Enabled = thisUserDWID.Length >= Class_Enum.A_Class.YSJB_Val.J4JY
+        Rad_xQ.Enabled = thisUserDWID.Length >= Class_Enum.A_Class.YSJB_Val.本县
+        Rad_xx.Enabled = thisUserDWID.Length >= Class_Enum.A_Class.YSJB_Val.本校
         TabPageName = TabC.SelectedTab.Text
         Com_NJ.SelectedIndex = Array.IndexOf(New String() {"G", "C", "X"}, Init.XD)
     End Sub
@@ -151,7 +151,7 @@ Partial Public Class 报表
         thisKL = IIf(Rad1.Checked, Init.e_kl.文科, IIf(Rad2.Checked, Init.e_kl.理科, IIf(Rad3.Checked, Init.e_kl.体艺, Init.e_kl.不分科)))
     End Sub
     Private Sub Rad_s_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rad_s.Click, Rad_xQ.Click, Rad_xx.Click
-        YS_JB = IIf(Rad_s.Checked, Class_Enum.A_Class.YSJB_Val.TJRJY, IIf(Rad_xQ.Checked, Class_Enum.A_Class.YSJB_Val.SRJY, Class_Enum.A_Class.YSJB_Val.J4JY))
+        YS_JB = IIf(Rad_s.Checked, Class_Enum.A_Class.YSJB_Val.本市, IIf(Rad_xQ.Checked, Class_Enum.A_Class.YSJB_Val.本县, Class_Enum.A_Class.YSJB_Val.本校))
     End Sub
     Private Sub Check_hwj_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check_hwj.CheckedChanged, G2WL.CheckedChanged
         seleWJ = Check_hwj.Checked
