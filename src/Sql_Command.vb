@@ -61,7 +61,7 @@ Module Sql_Command
         st &= scG2tj(kl)
         Return st
     End Function
-    Private Sub mcTofs(ByRef mc() As Integer, TableName As String, DataBaseName As String, Optional kl As Init.e_kl = 0)
+    Private Sub mcTofs(ByRef mc() As Integer, TableName As String, DataBaseName As String, Optional kl As Init.e_kl = Init.e_kl.不分科)
         Dim Md As Integer = mc.Length '加1为表中的段数
         Dim st As String = ""
         Dim Dt As DataTable
@@ -216,7 +216,7 @@ Module Sql_Command
         subsql = subsql & scG2tj(kl)
         Return subsql
     End Function
-    Private Sub GetQFD(ByRef dt As DataTable, tablName As String, dataBaseName As String, xk As String, jmfz As Integer, Optional kl As Init.e_kl = 0)
+    Private Sub GetQFD(ByRef dt As DataTable, tablName As String, dataBaseName As String, xk As String, jmfz As Integer, Optional kl As Init.e_kl = Init.e_kl.不分科)
         If dt Is Nothing Then Exit Sub
         For Each dr As DataRow In dt.Rows
             Dim fz As Single
@@ -628,7 +628,7 @@ Module Sql_Command
         If kl = Init.e_kl.体艺 Then
             substr = substr & " and ty=1 " & vbCrLf
         End If
-        If kl = 0 Then
+        If kl = Init.e_kl.不分科 Then
             substr = substr & " and 1=1 " & vbCrLf
         End If
 
@@ -683,7 +683,7 @@ Module Sql_Command
         If kl = Init.e_kl.文科 Then _sql = _sql & " and ls>0 and ty=0 " & IIf(wj, "", "and wj=0 ") & vbCrLf
         If kl = Init.e_kl.理科 Then _sql = _sql & " and wl>0 and ty=0 " & IIf(wj, "", "and wj=0 ") & vbCrLf
         If kl = Init.e_kl.体艺 Then _sql = _sql & " and ty=1 " & vbCrLf
-        If kl = 0 Then _sql = _sql & " and 1=1 " & vbCrLf
+        If kl = Init.e_kl.不分科 Then _sql = _sql & " and 1=1 " & vbCrLf
         _sql = _sql & " order by " & zf & " desc"
         Dt = Init.db.DataTable_Get(_sql, DataBaseName)
 
@@ -765,27 +765,27 @@ Module Sql_Command
 
     End Sub
     '=============以上为与A无关的函数
-    Private Function scG2tj(kl As String) As String
+    Private Function scG2tj(kl As Init.e_kl) As String
         Dim _st As String = ""
 
-        If kl = 1 Then
+        If kl = Init.e_kl.文科 Then
             If Init.G2 Then
                 _st = " AND wl>0 and ty=0  " & vbCrLf
             Else
                 _st = " AND ls>0 and ty=0 " & vbCrLf
             End If
-        ElseIf kl = 2 Then
+        ElseIf kl = Init.e_kl.理科 Then
             If Init.G2 Then
                 _st = " and ls>0 and ty=0  " & vbCrLf
             Else
                 _st = " AND wl>0 and ty=0" & vbCrLf
             End If
-        ElseIf kl = 3 Then
+        ElseIf kl = Init.e_kl.体艺 Then
             If Init.G2 Then
             Else
                 _st = " AND ty=1 " & vbCrLf
             End If
-        ElseIf kl = 0 Then
+        ElseIf kl = Init.e_kl.不分科 Then
             _st = " and 1=1 " & vbCrLf
         End If
 
