@@ -126,8 +126,7 @@ Public Class Login
         End Try
     End Sub
     Private Sub WriteReg()
-        Dim id As String = thisUserID
         My.Computer.Registry.CurrentUser.CreateSubKey("CloudLogNane").Close()
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\CloudLogNane", "LogNane", id)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\CloudLogNane", "LogNane", thisUserID)
     End Sub
 End Class

@@ -50,7 +50,6 @@ Public Class OLEDB
         Dim sql As String = "select '" + DSDM + "'+left(考号,4) as 单位 ,count(*) as 人数  From [" + sheetName + "] WHERE not(考号 is null) Group by '" + DSDM + "'+left(考号,4)"
 
         Dim command As New OleDbDataAdapter(String.Format(sql, sheetName), connection)
-        Dim ds As New DataSet()
         Dim dt As New DataTable
         Try
             command.Fill(dt)
@@ -65,7 +64,6 @@ Public Class OLEDB
         Dim connection As New OleDbConnection(connString)
         Dim sql As String = "select '" + DSDM + "'+left(考号,4) as 单位,考号,count(*) as 人数  From [" + sheetName + "] WHERE not(考号 is null) Group by 考号 having count(考号)>1"
         Dim command As New OleDbDataAdapter(String.Format(sql, sheetName), connection)
-        Dim ds As New DataSet()
         Dim dt As New DataTable
         Try
             command.Fill(dt)
@@ -80,7 +78,6 @@ Public Class OLEDB
         Dim connection As New OleDbConnection(connString)
         Dim sql As String = "select *  from [" + sheetName + "] where 1<>1"
         Dim command As New OleDbDataAdapter(String.Format(sql, sheetName), connection)
-        Dim ds As New DataSet()
         Dim dt As New DataTable
         Try
             command.Fill(dt)
@@ -113,7 +110,6 @@ Public Class OLEDB
             sql = sql.Trim(","c)
             sql += " from [" + sheetName + "] WHERE not(考号 is null)"
             Dim command As New OleDbDataAdapter(String.Format(sql, sheetName), connection)
-            Dim ds As New DataSet()
             Dim dt As New DataTable
             command.Fill(dt)
             Return dt

@@ -87,7 +87,7 @@ Public Class PUB_SqlDB
             ' Inside ImportsCJ this name is both the MERGE target and the KSDJ ID looked up for
             ' ZFXK, and the parameter there is varchar(20).
             cmd.Parameters.AddWithValue("@TableName", TargetName)
-            Dim RSt As Integer = CInt(cmd.ExecuteScalar)
+            cmd.ExecuteScalar()
             cn.Close()
             cn.Dispose()
         Catch ex As Exception
@@ -557,7 +557,7 @@ Public Class PUB_SqlDB
             ' Only @TableName is passed, so ProcName must name a procedure with that single
             ' parameter, as scABC has.
             cmd.Parameters.AddWithValue("@TableName", TableName)
-            Dim RSt As Integer = CInt(cmd.ExecuteScalar)
+            cmd.ExecuteScalar()
             cn.Close()
             cn.Dispose()
         Catch ex As Exception

@@ -67,7 +67,6 @@ Module Sql_Command
         Dim Dt As DataTable
 
         Dim smc As Integer = mc.Max
-        Dim ar(Md - 1) As Integer
         st = "select top " & smc & " zf from " & TableName & " WHERE (1=1) "
         '取分科sql
 

@@ -414,7 +414,6 @@ Public Class 成绩导入
             ' This is a substring test, so any field name contained in this string gets text
             ' format. Text format stops long digit strings from being turned into numbers.
             If "考号姓名身份证号".IndexOf(XKMCs(i)) > -1 Then
-                Dim n As String = i & ":" & "0"
                 xlw.Range(xlw.Cells(1, i + 1), xlw.Cells(20000, i + 1)).NumberFormatLocal = "@"
             End If
 
