@@ -354,7 +354,7 @@ Partial Public Class 报表
             MsgBox("没有达线的学生", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
-        OutTable(GetYSTable(BJALLKS, dr(0)("二本达线"), thisTableName, thisBaseName, scope.Length, thisKL, "zf", seleWJ Or scope.Length < 6), "达线明细表")
+        OutTable(GetYSTable(BJALLKS, dr(0)("二本达线"), thisTableName, thisBaseName, scope.Length, thisKL, "zf", seleWJ Or scope.Length < Class_Enum.A_Class.YSJB_Val.本校), "达线明细表")
     End Sub
 #End Region
 End Class
