@@ -25,7 +25,7 @@ Partial Class Login
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Login))
         Me.Com_yx = New System.Windows.Forms.ComboBox
         Me.Text_id = New System.Windows.Forms.TextBox
-        Me.Text__pass = New System.Windows.Forms.TextBox
+        Me.Text_pass = New System.Windows.Forms.TextBox
         Me.Butt_ok = New System.Windows.Forms.Button
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
@@ -56,15 +56,15 @@ Partial Class Login
         Me.Text_id.TabIndex = 1
         Me.Text_id.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
-        'Text__pass
+        'Text_pass
         '
-        Me.Text__pass.Location = New System.Drawing.Point(121, 179)
-        Me.Text__pass.MaxLength = 10
-        Me.Text__pass.Name = "Text__pass"
-        Me.Text__pass.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.Text__pass.Size = New System.Drawing.Size(140, 21)
-        Me.Text__pass.TabIndex = 2
-        Me.Text__pass.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Text_pass.Location = New System.Drawing.Point(121, 179)
+        Me.Text_pass.MaxLength = 10
+        Me.Text_pass.Name = "Text_pass"
+        Me.Text_pass.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.Text_pass.Size = New System.Drawing.Size(140, 21)
+        Me.Text_pass.TabIndex = 2
+        Me.Text_pass.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'Butt_ok
         '
@@ -146,7 +146,7 @@ Partial Class Login
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Butt_ok)
-        Me.Controls.Add(Me.Text__pass)
+        Me.Controls.Add(Me.Text_pass)
         Me.Controls.Add(Me.Com_yx)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -161,7 +161,7 @@ Partial Class Login
     End Sub
     Friend WithEvents Com_yx As System.Windows.Forms.ComboBox
     Friend WithEvents Text_id As System.Windows.Forms.TextBox
-    Friend WithEvents Text__pass As System.Windows.Forms.TextBox
+    Friend WithEvents Text_pass As System.Windows.Forms.TextBox
     Friend WithEvents Butt_ok As System.Windows.Forms.Button
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label2 As System.Windows.Forms.Label

@@ -21,7 +21,7 @@ Public Class Login
 
     End Sub
     Private Sub myLogin()
-        Dim id As String = Text_id.Text.Trim, pass As String = Text__pass.Text.Trim
+        Dim id As String = Text_id.Text.Trim, pass As String = Text_pass.Text.Trim
         Dim SQL As String = "select id ,xm,dw,tel ,fun,password,xm,OP from myuser where id='" & id.Replace("'", "''") & "' and password='" & pass.Replace("'", "''") & "'"
 
 

@@ -15,11 +15,11 @@ Public Class SqlServerTests
         ResetUsers()
         Using f As New Login, d As New Dialogs(f)
             f.Show()
-            f.Text_id.Text = "G139901" : f.Text__pass.Text = "pw2"
+            f.Text_id.Text = "G139901" : f.Text_pass.Text = "pw2"
             f.Butt_ok.PerformClick()
             Assert.Equal({"登录ID 或 密码有误"}, d.Messages)
             Assert.Empty(d.Shown)
-            f.Text__pass.Text = "pw1"
+            f.Text_pass.Text = "pw1"
             f.Butt_ok.PerformClick()
             Assert.IsType(Of UserGL)(Assert.Single(d.Shown))
             Assert.Equal("1399", thisUserDWID)
