@@ -634,7 +634,7 @@ Module Sql_Command
         sub6sql = substr
     End Function
     Public Function GetYSTable(ByRef GroupDT As DataTable, yss As Integer, TableName As String, DataBaseName As String, ys_jb As Integer, kl As Init.e_kl, zf As String, wj As Boolean) As DataTable
-        Dim _cndtion As String = " and 1=1 " & IIf(wj, "", "and wj=0 ")
+        Dim _condition As String = " and 1=1 " & IIf(wj, "", "and wj=0 ")
         Dim _field As String = ""
         Dim gl As String = ""
         gl = "select  min(a.zf) as fz from (select top " & yss & " " & zf & " AS zf from " & TableName & " where id like '" & Init.thisUserDWID.Substring(0, ys_jb) & "%'"
@@ -642,24 +642,24 @@ Module Sql_Command
             Case Init.e_kl.不分科
                 _field = _field & ",yj as 语加,sj as 数加,wl as 物理,hx as 化学,sw as 生物,ls as 历史,dl as 地理,zz as 政治"
             Case Init.e_kl.理科
-                _cndtion = " and wl>0 and ty=0 " & IIf(wj, "", "and wj=0 ")
+                _condition = " and wl>0 and ty=0 " & IIf(wj, "", "and wj=0 ")
                 _field = _field & ",sj as 数加,"
                 _field = _field & "(case when wla=1 then 'A+' when wla=2 then 'A'  when wla=4 then 'B+'  when wla=8 then 'B'  when wla=16 then 'C'  when wla=32 then 'D' END) as 物理,"
                 _field = _field & "(case when hxa=1 then 'A+' when hxa=2 then 'A'  when hxa=4 then 'B+'  when hxa=8 then 'B'  when hxa=16 then 'C'  when hxa=32 then 'D' END) as 化学,"
                 _field = _field & "(case when swa=1 then 'A+' when swa=2 then 'A'  when swa=4 then 'B+'  when swa=8 then 'B'  when swa=16 then 'C'  when swa=32 then 'D' END) as 生物 "
             Case Init.e_kl.文科
-                _cndtion = " and ls>0 and ty=0  " & IIf(wj, "", "and wj=0 ")
+                _condition = " and ls>0 and ty=0  " & IIf(wj, "", "and wj=0 ")
                 _field = _field & ",yj as 语加,"
                 _field = _field & "(case when lsa=1 then 'A+' when lsa=2 then 'A'  when lsa=4 then 'B+'  when lsa=8 then 'B'  when lsa=16 then 'C'  when lsa=32 then 'D' END) as 历史,"
                 _field = _field & "(case when dla=1 then 'A+' when dla=2 then 'A'  when dla=4 then 'B+'  when dla=8 then 'B'  when dla=16 then 'C'  when dla=32 then 'D' END) as 地理,"
                 _field = _field & "(case when zza=1 then 'A+' when zza=2 then 'A'  when zza=4 then 'B+'  when zza=8 then 'B'  when zza=16 then 'C'  when zza=32 then 'D' END) as 政治 "
 
             Case Init.e_kl.体艺
-                _cndtion = " and ty=1  "
+                _condition = " and ty=1  "
         End Select
 
         gl = gl & " and id like '" & Init.thisUserXQID & "%'" '如果是校区用户仅使用校区内数据,因为此函数在pointsTeacher中调用,pointsTeacher中是本校成绩,否则是全县成绩,而start4_15中是是本校成绩,反会造成不准.
-        gl = gl & _cndtion & " order by " & zf & " desc) as a"
+        gl = gl & _condition & " order by " & zf & " desc) as a"
         Dim Dt As DataTable
         Dt = Init.db.DataTable_Get(gl, DataBaseName)
 
@@ -678,7 +678,7 @@ Module Sql_Command
         _sql = "select 1 as 序号,left(id,6) as 单位,substring(id," & IIf(Init.XD = "C", 9, 7) & ",2) as 班级,xm as 姓名," & zf & " as 总分,yw as 语文,sx as 数学,yy as 英语"
         _sql = _sql & _field
         _sql = _sql & " From " & TableName
-        _sql = _sql & " where id like '" & Init.thisUserDWID.Substring(0, ys_jb) & "%' and " & zf & ">=" & fz & " " & _cndtion
+        _sql = _sql & " where id like '" & Init.thisUserDWID.Substring(0, ys_jb) & "%' and " & zf & ">=" & fz & " " & _condition
         If kl = Init.e_kl.文科 Then _sql = _sql & " and ls>0 and ty=0 " & IIf(wj, "", "and wj=0 ") & vbCrLf
         If kl = Init.e_kl.理科 Then _sql = _sql & " and wl>0 and ty=0 " & IIf(wj, "", "and wj=0 ") & vbCrLf
         If kl = Init.e_kl.体艺 Then _sql = _sql & " and ty=1 " & vbCrLf
@@ -691,10 +691,10 @@ Module Sql_Command
         Next
         dmTOmc(Dt)
         If ys_jb = Class_Enum.A_Class.YSJB_Val.本校 Then
-            _sql = "select substring(id," & IIf(Init.XD = "C", 9, 7) & ",2)+'班' as 单位,count(*) AS RS from " & TableName & " where " & zf & ">=" & fz & " " & _cndtion & " and id like '" & Init.thisUserDWID.Substring(0, ys_jb) & "%' group by substring(id," & IIf(Init.XD = "C", 9, 7) & ",2)"
+            _sql = "select substring(id," & IIf(Init.XD = "C", 9, 7) & ",2)+'班' as 单位,count(*) AS RS from " & TableName & " where " & zf & ">=" & fz & " " & _condition & " and id like '" & Init.thisUserDWID.Substring(0, ys_jb) & "%' group by substring(id," & IIf(Init.XD = "C", 9, 7) & ",2)"
             GroupDT = Init.db.DataTable_Get(_sql, DataBaseName)
         Else
-            _sql = "select left(id,6) as 单位,count(*) AS RS from " & TableName & " where " & zf & ">=" & fz & " " & _cndtion & " and id like '" & Init.thisUserDWID.Substring(0, ys_jb) & "%' group by left(id,6)"
+            _sql = "select left(id,6) as 单位,count(*) AS RS from " & TableName & " where " & zf & ">=" & fz & " " & _condition & " and id like '" & Init.thisUserDWID.Substring(0, ys_jb) & "%' group by left(id,6)"
             GroupDT = Init.db.DataTable_Get(_sql, DataBaseName)
             dmTOmc(GroupDT)
         End If
