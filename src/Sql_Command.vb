@@ -215,14 +215,14 @@ Module Sql_Command
         subsql = subsql & scG2tj(kl)
         Return subsql
     End Function
-    Private Sub GetQFD(ByRef dt As DataTable, tablName As String, dataBaseName As String, xk As String, jmfz As Integer, Optional kl As Init.e_kl = Init.e_kl.不分科)
+    Private Sub GetQFD(ByRef dt As DataTable, tableName As String, dataBaseName As String, xk As String, jmfz As Integer, Optional kl As Init.e_kl = Init.e_kl.不分科)
         If dt Is Nothing Then Exit Sub
         For Each dr As DataRow In dt.Rows
             Dim fz As Single
             Dim subDM As String = dr("单位").ToString.Trim
             Dim stsql As String = ""
             stsql = "select min(a.tmp) from ("
-            stsql = stsql & "select TOP 50 PERCENT " & xk & " as tmp from " & tablName & " where id like '" & subDM & "%' and " & xk & ">0 "
+            stsql = stsql & "select TOP 50 PERCENT " & xk & " as tmp from " & tableName & " where id like '" & subDM & "%' and " & xk & ">0 "
             If kl = Init.e_kl.文科 Then
                 stsql = stsql & " and ls>0 and ty=0 " & vbCrLf
             ElseIf kl = Init.e_kl.理科 Then
@@ -239,7 +239,7 @@ Module Sql_Command
             If qdt.Rows(0)(0) Is DBNull.Value Then Continue For
             fz = qdt.Rows(0)(0)
             If fz = 0 Then Continue For
-            stsql = "select avg(case when " & xk & ">=" & fz & " then " & xk & " end) -avg(case when " & xk & "<" & fz & " and " & xk & ">0 then " & xk & " end) from " & tablName & " where id like '" & subDM & "%'"
+            stsql = "select avg(case when " & xk & ">=" & fz & " then " & xk & " end) -avg(case when " & xk & "<" & fz & " and " & xk & ">0 then " & xk & " end) from " & tableName & " where id like '" & subDM & "%'"
             If kl = Init.e_kl.文科 Then
                 stsql = stsql & " and ls>0 and ty=0" & vbCrLf
             ElseIf kl = Init.e_kl.理科 Then
